@@ -1,0 +1,70 @@
+Namespace DailyReport
+Partial Class Fr_doshitu
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Codedelete_btn As Button
+    Friend WithEvents ganseki_classic_dgv As DataGridViewEx
+    Friend WithEvents V3_Code_TabControl As TabControl
+    Friend WithEvents TabPage7 As TabPage
+    Friend WithEvents v3_subcode_dgv As DataGridView
+    Friend WithEvents v3_soilcode_dgv As DataGridView
+    Friend WithEvents taiseki_tp As TabPage
+    Friend WithEvents TabPage10 As TabPage
+    Friend WithEvents TabPage12 As TabPage
+    Friend WithEvents TabPage13 As TabPage
+    Friend WithEvents v3_taiseki_rock_dgv As DataGridView
+    Friend WithEvents v3_taiseki_rockface_dgv As DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn26 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn27 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn23 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn24 As DataGridViewTextBoxColumn
+    Friend WithEvents igneous_rock_dgv As DataGridView
+    Friend WithEvents TabPage4 As TabPage
+    Friend WithEvents igneous_rockface_dgv As DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn25 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn31 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn32 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn33 As DataGridViewTextBoxColumn
+    Friend WithEvents Column14 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn34 As DataGridViewTextBoxColumn
+    Friend WithEvents Column15 As DataGridViewTextBoxColumn
+    Friend WithEvents Column16 As DataGridViewTextBoxColumn
+    Friend WithEvents metamorphic_rockface_dgv As DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn35 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn36 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn37 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn38 As DataGridViewTextBoxColumn
+    Friend WithEvents TabPage9 As TabPage
+    Friend WithEvents metamorphic_rock_dgv As DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn39 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn40 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn41 As DataGridViewTextBoxColumn
+    Friend WithEvents another_rock_dgv As DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn43 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn44 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn45 As DataGridViewTextBoxColumn
+    Friend WithEvents Column7 As DataGridViewTextBoxColumn
+    Friend WithEvents Column13 As DataGridViewTextBoxColumn
+    Friend WithEvents another_rockface_dgv As DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn42 As DataGridViewTextBoxColumn
+    Friend WithEvents Label4 As Label
+    Friend WithEvents InputCode_Button As Button
+    Friend WithEvents Select_Name_TextBox As TextBox
+    Friend WithEvents Select_Code_TextBox As TextBox
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Select_Symbol_TextBox As TextBox
+    Friend WithEvents Label5 As Label
+    Friend WithEvents Label7 As Label
+    Friend WithEvents Name_TextBox As TextBox
+    Friend WithEvents densitydep As DataGridViewTextBoxColumn
+    Friend WithEvents r_dname As DataGridViewTextBoxColumn
+    Friend WithEvents densitycode As DataGridViewComboBoxColumn
+    Friend WithEvents densitystate As DataGridViewTextBoxColumn
+    Friend WithEvents consistencycode As DataGridViewComboBoxColumn
+    Friend WithEvents consistencystate As DataGridViewTextBoxColumn
+    Friend WithEvents TabPage5 As TabPage
+    Friend WithEvents UserCode_Rock_DGV As DataGridView
+    Friend WithEvents UserCode_RockFace_DGV As DataGridView
+End Class
+End Namespace
