@@ -1,3 +1,5 @@
+Imports DailyReport.FuncFrTest
+
 Namespace DailyReport
 Partial Public Class Fr_test
     Inherits System.Windows.Forms.Form

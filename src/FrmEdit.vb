@@ -284,14 +284,15 @@ Public Class FrmEdit
 
     Private Sub SaveFiles()
         CCsv.WriteCSV()
-        CXml.Save(_xmlPath)
+        Dim errormess As String = ""
+        Dim saved As Boolean = CXml.Save(_xmlPath, errormess)
 
         ' This derives the second file from the XML path, for example Report\B-1.xml gives
         ' Report\B-1_v4.xml.
         Dim strXml4Path As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(_xmlPath), $"{System.IO.Path.GetFileNameWithoutExtension(_xmlPath)}_v4.xml")
         Dim cBoringXmlClassV4 As New BoringXmlClassV4(CXml)
 
-        cBoringXmlClassV4.Save(strXml4Path)
+        If saved Then saved = cBoringXmlClassV4.Save(strXml4Path, errormess)
 
         ' This must come before the CSV writes, since the DateCsv folder is not created on load.
         If Not System.IO.Directory.Exists(_dateCsvDirectory) Then
@@ -308,7 +309,7 @@ Public Class FrmEdit
         CDateCsv.WriteObserveDigStatus()
         CDateCsv.WriteDigStatus()
 
-        MessageBox.Show("データを保存しました。", "日報編集画面", MessageBoxButtons.OK)
+        MessageBox.Show(If(saved, "データを保存しました。", errormess), "日報編集画面", MessageBoxButtons.OK)
     End Sub
 
 

@@ -197,4 +197,50 @@ Public Structure SurveyBaseStructure
         End If
     End Function
 End Structure
+Public Class FrmMain
+    ' 0: 日報作成, 1: 日報編集 (frmSelect のモード)
+    Public Shared FlgSelect As Integer
+    'データフォルダ（調査フォルダ、TestFinished.txt、OfficeAddress.txt、書式.xls）
+    Public Shared DataPath As String = Application.StartupPath & "\Data"
+    '設定フォルダ（ユーザーのコード表、定型文）
+    Public Shared SettingPath As String = Application.StartupPath & "\Setting"
+    Public Shared SelectedTestName As String
+    Public Shared SelectedBoringName As String
+    Public Shared SelectedFolderPath As String
+    Public Shared SelectedCsvPath As String
+    Public Shared DatReportEditing As Date
+
+    Private Sub FrmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        System.IO.Directory.CreateDirectory(DataPath)
+        For Each folder As String In {"code\doshitu\ver300", "code\hyoudai\referdata", "code\sample"}
+            System.IO.Directory.CreateDirectory(SettingPath & "\" & folder)
+        Next
+    End Sub
+
+    Private Sub BtnCreate_Click(sender As Object, e As EventArgs) Handles BtnCreate.Click
+        FlgSelect = 0
+        frmSelect.Show()
+        Me.Visible = False
+    End Sub
+
+    Private Sub BtnEdit_Click(sender As Object, e As EventArgs) Handles BtnEdit.Click
+        FlgSelect = 1
+        frmSelect.Show()
+        Me.Visible = False
+    End Sub
+
+    Private Sub BtnOpenExcel_Click(sender As Object, e As EventArgs) Handles BtnOpenExcel.Click
+        FrmOpenExcel.Show()
+        Me.Visible = False
+    End Sub
+
+    Private Sub BtnMail_Click(sender As Object, e As EventArgs) Handles BtnMail.Click
+        frmMail.Show()
+        Me.Visible = False
+    End Sub
+
+    Private Sub BtnClose_Click(sender As Object, e As EventArgs) Handles BtnClose.Click
+        Me.Close()
+    End Sub
+End Class
 End Namespace

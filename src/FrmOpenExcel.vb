@@ -51,7 +51,7 @@ Public Class FrmOpenExcel
         lbxFileName.Items.Clear()
         CbxBoringName.Items.Clear()
 
-        For Each dir In Directory.GetDirectories(FrmMain.DataPath & "\" & CbxTestName.SelectedItem)
+        For Each dir As String In Directory.GetDirectories(FrmMain.DataPath & "\" & CbxTestName.SelectedItem)
             CbxBoringName.Items.Add(Path.GetFileName(dir))
         Next
 

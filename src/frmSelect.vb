@@ -257,7 +257,7 @@ Public Class frmSelect
     End Function
 
     Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles Button1.Click
-        Dim frmTest As New frmSelectTest
+        Dim frmTest As frmSelectTest = My.Forms.frmSelectTest
         frmTest.Show()
         ' Hiding keeps this form alive. The boring list is rebuilt in VisibleChanged when it is
         ' shown again.
