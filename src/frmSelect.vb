@@ -115,7 +115,7 @@ Public Class frmSelect
             dlgSelectDate.DatDtpVal = Date.Today
             If dlgSelectDate.ShowDialog() = DialogResult.OK Then
                 'ファイル名を取得                
-                sCsvPath = boringPaths(lbxDirBoring.SelectedIndex) & "\" & dlgSelectDate.StrCsvName()
+                sCsvPath = Path.Combine(CStr(boringPaths(lbxDirBoring.SelectedIndex)), dlgSelectDate.StrCsvName())
                 ' csvPaths holds every CSV of the selected boring folder, so a match means a
                 ' report for that date already exists. The comparison is an exact string match.
                 If csvPaths.IndexOf(sCsvPath) >= 0 Then
@@ -291,8 +291,8 @@ Public Class frmSelect
                 ' On the first show after Load, an index other than -1 is replaced by the position
                 ' of the saved survey name, or by -1 if that folder is now finished or gone.
                 If SelectedTestIndex <> -1 Then
-                    If TestPaths.Contains(FrmMain.DataPath + "\" + My.Settings.SelectedTestName) Then
-                        SelectedTestIndex = TestPaths.IndexOf(FrmMain.DataPath + "\" + My.Settings.SelectedTestName)
+                    If TestPaths.Contains(Path.Combine(FrmMain.DataPath, My.Settings.SelectedTestName)) Then
+                        SelectedTestIndex = TestPaths.IndexOf(Path.Combine(FrmMain.DataPath, My.Settings.SelectedTestName))
                     Else
                         SelectedTestIndex = -1
                     End If

@@ -38,6 +38,9 @@ Public Class frmSelectTest
             Exit Sub
         End If
         frmSelect.SelectedTestIndex = lbxTestName.SelectedIndex
+        ' frmSelect restores the saved name on its first show with a survey folder, so it is
+        ' saved here too.
+        My.Settings.SelectedTestName = CStr(lbxTestName.SelectedItem)
         Close()
     End Sub
 
