@@ -96,7 +96,11 @@ Namespace MSMAPI
                 For Each recip In _recipients
                     Select Case recip(1)
                         Case "2" : message.CC.Add(recip(0))
-                        Case "3" : message.Bcc.Add(recip(0))
+                        Case "3"
+                            message.Bcc.Add(recip(0))
+                            ' The pickup file leaves Bcc out of the headers; the mail system
+                            ' that takes the file still needs it.
+                            message.Headers.Add("X-Receiver", recip(0))
                         Case Else : message.To.Add(recip(0))
                     End Select
                 Next

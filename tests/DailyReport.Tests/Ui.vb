@@ -1,4 +1,6 @@
+Imports Xunit
 Imports System.Reflection
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
 ''' Drives the program's modal dialogs from a test. A timer on the test's thread looks at the open
