@@ -328,7 +328,7 @@ Partial Public Class Fr_doshitu
                     End Select
                 End If
 
-                If columnIndex = 0 AndAlso rowIndex > dgv.RowCount Then
+                If columnIndex = 0 AndAlso rowIndex >= dgv.RowCount Then
                     dgv.Rows.Add()
                 End If
                 ' The cell shows "code name (mark)". The three lists receive every entry in file

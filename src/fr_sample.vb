@@ -326,9 +326,9 @@ Public Class fr_sample
     '　戻値：なし
     '-------------------------------------------------------------------------------
     Private Sub Codeshow2(dgv As DataGridView, file As String, row As Integer)
-        ' The file is read from code\sample beside the executable, in the system default encoding.
+        ' The file is read from code\sample beside the executable, in Shift_JIS.
         ' Each line is "code,method".
-        Dim strReader As New StreamReader(Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) & "\code\sample\" & file, System.Text.Encoding.Default)
+        Dim strReader As New StreamReader(Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) & "\code\sample\" & file, System.Text.Encoding.GetEncoding("Shift_JIS"))
         Dim i As Integer
         Dim ic As Integer
         Dim datmember As String

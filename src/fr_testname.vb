@@ -44,9 +44,9 @@ Public Class fr_testname
         '試験名リストの読み込み
         If File.Exists(filepath2) = True Then
 
-            ' Reading and writing both use Encoding.Default, so the list file is read back in the
+            ' Reading and writing both use Shift_JIS, so the list file is read back in the
             ' same encoding it was saved in.
-            Using sr As New StreamReader(filepath2, Encoding.Default)
+            Using sr As New StreamReader(filepath2, Encoding.GetEncoding("Shift_JIS"))
                 Do While sr.Peek() >= 0
                     Dim TagName As String = sr.ReadLine
                     '空白行の無視
@@ -100,7 +100,7 @@ Public Class fr_testname
             End If
         Next
         '試験名リストファイル更新
-        Using sw As New StreamWriter(_settingFilePath, False, Encoding.Default)
+        Using sw As New StreamWriter(_settingFilePath, False, Encoding.GetEncoding("Shift_JIS"))
             ' Every item is written, checked or not. This replaces the whole file.
             For j As Integer = 0 To TestName_CLB.Items.Count - 1
                 sw.WriteLine(TestName_CLB.Items(j))
@@ -142,7 +142,7 @@ Public Class fr_testname
         ' pressed.
         TestName_CLB.Items.Clear()
         '試験名リストの読み込み
-        Using sr As New StreamReader(_settingFilePathForFirst, Encoding.Default)
+        Using sr As New StreamReader(_settingFilePathForFirst, Encoding.GetEncoding("Shift_JIS"))
             Do While sr.Peek() >= 0
                 Dim TagName As String = sr.ReadLine
                 '空白行の無視

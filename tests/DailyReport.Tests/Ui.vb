@@ -9,9 +9,12 @@ Imports System.Reflection
 ''' </summary>
 Public Module Ui
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>Exceptions that the forms' event handlers threw into the message loop.</summary>
+    Public ReadOnly Errors As New List(Of Exception)
     Private ReadOnly _answers As New Queue(Of DialogResult)
     Private ReadOnly _handlers As New List(Of Func(Of Form, Boolean))
     Private _timer As Timer
+    Private _hooked As Boolean
 
     ''' <summary>A fresh DataPath and SettingPath in a new temporary folder.</summary>
     Public Function NewFolders() As String
@@ -31,6 +34,11 @@ Public Module Ui
             f.Dispose()
         Next
         Messages.Clear()
+        Errors.Clear()
+        If Not _hooked Then
+            AddHandler Application.ThreadException, Sub(sender, e) Errors.Add(e.Exception)
+            _hooked = True
+        End If
         _answers.Clear()
         _handlers.Clear()
         If _timer IsNot Nothing Then _timer.Dispose()

@@ -1,0 +1,33 @@
+Imports DailyReport
+
+''' <summary>Opens FrmEdit on a new report of survey S1, boring B-1, 2026-12-01.</summary>
+Friend Module Editors
+    Public ReadOnly Property Forms As My.MyProject.MyForms
+        Get
+            Return My.MyProject.Forms
+        End Get
+    End Property
+
+    Public Function BoringFolder() As String
+        Return Path.Combine(FrmMain.DataPath, "S1", "B-1")
+    End Function
+
+    ''' <param name="ver210">a saved Report\B-1.xml of DTD 2.10 is loaded</param>
+    Public Function OpenEdit(Optional ver210 As Boolean = False) As FrmEdit
+        Ui.NewFolders()
+        Dim boring = BoringFolder()
+        Directory.CreateDirectory(Path.Combine(boring, "Report"))
+        If ver210 Then
+            Dim xml As New BoringXMLClass("", "") With {.DTD = DTDVesion.VER210}
+            Assert.True(xml.Save(Path.Combine(boring, "Report", "B-1.xml"), ""))
+        End If
+        FrmMain.FlgSelect = 0
+        FrmMain.SelectedTestName = "S1"
+        FrmMain.SelectedBoringName = "B-1"
+        FrmMain.SelectedFolderPath = boring
+        FrmMain.SelectedCsvPath = Path.Combine(boring, "20261201.csv")
+        FrmMain.DatReportEditing = New Date(2026, 12, 1)
+        Forms.FrmEdit.Show()
+        Return Forms.FrmEdit
+    End Function
+End Module
