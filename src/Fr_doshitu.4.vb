@@ -528,7 +528,7 @@ Partial Public Class Fr_doshitu
                         ' file and "岩石" goes to user_rock.csv.
                         If _v3Codes(i).CanChange AndAlso _
                             _v3Codes(i).Kind = "岩相" Then
-                            sw.WriteLine($"{_v3Codes(i).Name} , {_v3Codes(i).Symbol}, {_v3Codes(i).Code}")
+                            sw.WriteLine($"{_v3Codes(i).Name},{_v3Codes(i).Symbol},{_v3Codes(i).Code}")
                         End If
                     Next
                 End Using
@@ -546,7 +546,7 @@ Partial Public Class Fr_doshitu
                     For i As Integer = 0 To _v3Codes.Count - 1
                         If _v3Codes(i).CanChange AndAlso _
                             _v3Codes(i).Kind = "岩石" Then
-                            sw.WriteLine($"{_v3Codes(i).Name}, {_v3Codes(i).Symbol}, {_v3Codes(i).Code}")
+                            sw.WriteLine($"{_v3Codes(i).Name},{_v3Codes(i).Symbol},{_v3Codes(i).Code}")
                         End If
                     Next
                 End Using

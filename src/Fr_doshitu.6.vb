@@ -204,7 +204,7 @@ Partial Public Class Fr_doshitu
         Next i
     End Function
 
-    Private Function GetUpperCellValue(ByVal table As DataGridViewEx, ByVal columnIndex As Integer, ByVal rowIndex As Integer) As Double
+    Private Function GetUpperCellValue(ByVal table As DataGridView, ByVal columnIndex As Integer, ByVal rowIndex As Integer) As Double
         Dim depCell As DataGridViewCell
         ' This walks upward and returns the first non-empty cell without error text, or 0 when
         ' none exists.

@@ -32,6 +32,7 @@ Public Class Fr_refer
     Private Sub ReadData()
 
         DgvRefer.DataMember = Nothing
+        DgvRefer.Rows.Clear()
 
         ' Remembers which list the grid holds, so SaveData writes back to that list's file even
         ' after the label changes.
@@ -42,9 +43,9 @@ Public Class Fr_refer
 
         If Not IO.File.Exists(filePath) Then
             ' Only MemoUser and MemoGanbanUser get a default file copied from beside the
-            ' executable; the grid is left unfilled.
+            ' executable, which is then read; the other lists start empty.
             CopyFile(LblDataName.Text, filePath)
-            Return
+            If Not IO.File.Exists(filePath) Then Return
         End If
 
         Using sr As New IO.StreamReader(filePath, System.Text.Encoding.GetEncoding("Shift_JIS"))

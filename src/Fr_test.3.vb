@@ -118,24 +118,29 @@ Partial Public Class Fr_test
     End Sub
 
     Private Sub ClearAllData()
-        ' The DataMember is detached before the row count is set back to 20.
+        ' The DataMember is detached and the rows emptied before the row count is set back to 20.
         htest_dgv.DataMember = Nothing
+        htest_dgv.Rows.Clear()
         htest_dgv.RowCount = 20
         htest_dgv.CurrentCell = Nothing
 
         hytest_dgv.DataMember = Nothing
+        hytest_dgv.Rows.Clear()
         hytest_dgv.RowCount = 20
         hytest_dgv.CurrentCell = Nothing
 
         Ptest_dgv.DataMember = Nothing
+        Ptest_dgv.Rows.Clear()
         Ptest_dgv.RowCount = 20
         Ptest_dgv.CurrentCell = Nothing
 
         Stest_dgv.DataMember = Nothing
+        Stest_dgv.Rows.Clear()
         Stest_dgv.RowCount = 20
         Stest_dgv.CurrentCell = Nothing
 
         atest_dgv.DataMember = Nothing
+        atest_dgv.Rows.Clear()
         atest_dgv.RowCount = 20
         atest_dgv.CurrentCell = Nothing
     End Sub

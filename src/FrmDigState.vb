@@ -715,8 +715,6 @@ Public Class FrmDigState
     '前回情報のクリア
     '---------
     Private Sub ClearSavaData()
-        ' Samplingdata is emptied here as well, and this form does not fill it again.
-        FrmEdit.CXml.Samplingdata.Clear()
         FrmEdit.CDateCsv.ListDigStatus.Clear()
 
         FrmEdit.CXml.MaxCoreLengthdata.Clear()

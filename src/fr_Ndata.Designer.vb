@@ -277,7 +277,6 @@ Partial Class fr_Ndata
         Me.Ndata2_dgv.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Ndata2_dgv.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         DataGridViewCellStyle11.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle11.BackColor = System.Drawing.SystemColors.Control
         DataGridViewCellStyle11.Font = New System.Drawing.Font("MS UI Gothic", 12.0!)
@@ -289,6 +288,7 @@ Partial Class fr_Ndata
         Me.Ndata2_dgv.ColumnHeadersHeight = 40
         Me.Ndata2_dgv.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
         Me.Ndata2_dgv.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.N2dep, Me.DataGridViewTextBoxColumn2, Me.DataGridViewTextBoxColumn3, Me.DataGridViewTextBoxColumn4, Me.N2bikou})
+        Me.Ndata2_dgv.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.Ndata2_dgv.EditMode = System.Windows.Forms.DataGridViewEditMode.EditOnEnter
         Me.Ndata2_dgv.Location = New System.Drawing.Point(6, 6)
         Me.Ndata2_dgv.Name = "Ndata2_dgv"

@@ -535,6 +535,7 @@ Public Class fr_Ndata
     Private Sub Return_menu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles return_menu.Click
         If MessageBox.Show("現在表示中のデータは失われ、画面を表示したときの状態に戻ります。よろしいですか？", _
                            "標準貫入試験", System.Windows.Forms.MessageBoxButtons.OKCancel) = System.Windows.Forms.DialogResult.OK Then
+            Dataclear()
             Dataset()
         End If
     End Sub
@@ -608,9 +609,11 @@ Public Class fr_Ndata
     '初期化
     Private Sub Dataclear()
         Ndata_dgvex.DataMember = Nothing
+        Ndata_dgvex.Rows.Clear()
         Ndata_dgvex.RowCount = 50
         Ndata_dgvex.CurrentCell = Nothing
         Ndata2_dgv.DataMember = Nothing
+        Ndata2_dgv.Rows.Clear()
         Ndata2_dgv.RowCount = 500
         Ndata2_dgv.CurrentCell = Nothing
     End Sub

@@ -186,10 +186,12 @@ Public Class fr_sample
         sample_dgv.DataMember = Nothing
 
         ' Columns added for test names are left in place.
+        sample_dgv.Rows.Clear()
         sample_dgv.RowCount = 20
         sample_dgv.CurrentCell = Nothing
 
         material_dgv.DataMember = Nothing
+        material_dgv.Rows.Clear()
         material_dgv.RowCount = 20
         material_dgv.CurrentCell = Nothing
     End Sub

@@ -576,6 +576,7 @@ Public Class frmEditHeader
                 .InclinationAngle = txtInclinationAngle.Text
                 frmEdit.CXml.BoringBaseData.Angle = txtInclinationAngle.Text
             Else
+                .Direction = ""
                 .InclinationAngle = ""
             End If
 

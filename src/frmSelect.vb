@@ -87,12 +87,14 @@ Public Class frmSelect
         csvPaths.Reverse()  'ソートし逆順にする
         Dim strDate As Date
 
-        For Each strPath As String In csvPaths
+        For Each strPath As String In csvPaths.ToArray()
             ' Only files whose name before the first dot is exactly yyyyMMdd are listed; other CSV
-            ' files stay in csvPaths but get no line in lbxDate.
+            ' files are dropped from csvPaths, so that it pairs with lbxDate.
             If DateTime.TryParseExact(Split(Path.GetFileName(strPath), ".")(0), "yyyyMMdd", System.Globalization.CultureInfo.CurrentCulture, System.Globalization.DateTimeStyles.None, strDate) Then
                 lbxDate.Items.Add(strDate.ToString("yyyy年MM月dd日"))
                 dates.Add(strDate)
+            Else
+                csvPaths.Remove(strPath)
             End If
         Next
         ' In edit mode the latest date is selected so the button works without a click.
@@ -116,7 +118,7 @@ Public Class frmSelect
             If dlgSelectDate.ShowDialog() = DialogResult.OK Then
                 'ファイル名を取得                
                 sCsvPath = Path.Combine(CStr(boringPaths(lbxDirBoring.SelectedIndex)), dlgSelectDate.StrCsvName())
-                ' csvPaths holds every CSV of the selected boring folder, so a match means a
+                ' csvPaths holds every dated CSV of the selected boring folder, so a match means a
                 ' report for that date already exists. The comparison is an exact string match.
                 If csvPaths.IndexOf(sCsvPath) >= 0 Then
                     MessageBox.Show("既に日報を作成済みです。", formTitle, MessageBoxButtons.OK)

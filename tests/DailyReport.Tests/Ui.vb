@@ -88,6 +88,18 @@ Public Module Ui
         Next
     End Sub
 
+    ''' <summary>Brings forward the tab pages that hold the control, outermost first.</summary>
+    Public Sub ShowTabOf(control As Control)
+        If control.Parent Is Nothing Then Return
+        ShowTabOf(control.Parent)
+        If Not TypeOf control Is TabPage Then Return
+        ' Mono leaves the page hidden that is selected when another page is removed before the
+        ' form shows; selecting another page first shows it.
+        Dim tabs = DirectCast(control.Parent, TabControl)
+        If tabs.SelectedTab Is control AndAlso tabs.TabCount > 1 Then tabs.SelectedIndex = If(tabs.SelectedIndex = 0, 1, 0)
+        tabs.SelectedTab = DirectCast(control, TabPage)
+    End Sub
+
     ''' <summary>Lets queued window messages run.</summary>
     Public Sub Pump()
         For i = 1 To 5
