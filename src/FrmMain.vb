@@ -201,9 +201,9 @@ Public Class FrmMain
     ' 0: 日報作成, 1: 日報編集 (frmSelect のモード)
     Public Shared FlgSelect As Integer
     'データフォルダ（調査フォルダ、TestFinished.txt、OfficeAddress.txt、書式.xls）
-    Public Shared DataPath As String = Application.StartupPath & "\Data"
+    Public Shared DataPath As String = System.IO.Path.Combine(Application.StartupPath, "Data")
     '設定フォルダ（ユーザーのコード表、定型文）
-    Public Shared SettingPath As String = Application.StartupPath & "\Setting"
+    Public Shared SettingPath As String = System.IO.Path.Combine(Application.StartupPath, "Setting")
     Public Shared SelectedTestName As String
     Public Shared SelectedBoringName As String
     Public Shared SelectedFolderPath As String

@@ -20,7 +20,7 @@ Public Module Ui
     Public Function NewFolders() As String
         Reset()
         Dim root As String = Path.Combine(Path.GetTempPath(), "dr-" & Guid.NewGuid().ToString("N"))
-        DailyReport.FrmMain.DataPath = root & "\Data"
+        DailyReport.FrmMain.DataPath = Path.Combine(root, "Data")
         DailyReport.FrmMain.SettingPath = Path.Combine(root, "Setting")
         Directory.CreateDirectory(DailyReport.FrmMain.DataPath)
         For Each folder In {"code/doshitu/ver300", "code/hyoudai/referdata", "code/sample"}
