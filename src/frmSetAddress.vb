@@ -228,7 +228,12 @@ Public Class frmSetAddress
             End If
 
             '変更を確定
-            dgv.RefreshEdit()
+            ' Mono has no editing control for a check box cell and throws here; its check boxes
+            ' show the new values without it.
+            Try
+                dgv.RefreshEdit()
+            Catch ex As InvalidOperationException
+            End Try
         End If
     End Sub
 

@@ -22,7 +22,11 @@ Public Class MailTests
         mail.cbxTestName.SelectedIndex = 0
         mail.btnSetAddress.PerformClick()
         Dim setAddress = Forms.frmSetAddress
-        setAddress.dgvOfficeAddress.Rows.Add("o1@office.example", True, False, False)
+        ' A tick goes through the grid's CellValueChanged rule, as a click does.
+        setAddress.dgvOfficeAddress.Rows.Add("o1@office.example", False, False, False)
+        setAddress.dgvOfficeAddress.CurrentCell = setAddress.dgvOfficeAddress(1, 0)
+        setAddress.dgvOfficeAddress.BeginEdit(False)
+        setAddress.dgvOfficeAddress(1, 0).Value = True
         setAddress.dgvOfficeAddress.Rows.Add("o2@office.example", False, False, True)
         setAddress.dgvClientAddress.Rows.Add("c1@client.example", True, False, False)
         setAddress.dgvClientAddress.Rows.Add("c2@client.example", False, True, False)
