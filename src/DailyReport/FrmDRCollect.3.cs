@@ -1,6 +1,7 @@
 namespace DailyReport.DailyReport
 {
     using System;
+    using Excel = Microsoft.Office.Interop.Excel;
     using System.Windows.Forms;
     using YCH.CommonClass;
     using YCH.DataBase;

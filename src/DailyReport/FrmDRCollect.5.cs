@@ -11,7 +11,6 @@ using C1.Win.C1FlexGrid;
 using C1.Win.C1FlexGrid.Util;
 using Excel = Microsoft.Office.Interop.Excel;
 using Microsoft.JScript;
-using ZhiBanCommon.Common;
 using ZhiBanConfig.Common;
 using ZhiBanCommon;
 

@@ -1,4 +1,5 @@
 using System;
+using Excel = Microsoft.Office.Interop.Excel;
 using System.Collections;
 using System.Collections.Generic;
 using C1.Win.C1FlexGrid;

@@ -1,0 +1,85 @@
+// Host example: does the ERP shell's part for the daily-report module and no more. It sets the
+// login values, loads the database stand-in's tables from the CSV files of a folder (one table per
+// file, named as the file; the first line holds the column names), opens one of the module's
+// screens, and prints the statements the screen sent when it closes.
+//
+//   ZhiBan.exe <folder> FrmDRList | FrmDRUpload | FrmBaseDataSet
+//   ZhiBan.exe <folder> FrmScheduleArtificial | FrmScheduleElectricityFees | FrmScheduleMaterial <date>
+//   ZhiBan.exe <folder> FrmDRCollect <type 0-3> <mode 1-4> <date> [report ID]
+using System;
+using System.Data;
+using System.Globalization;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using DailyReport.DailyReport;
+using TELLEVAN.CommonClass;
+using Data = TELLEVAN.DataBase.Data;
+
+namespace ZhiBan
+{
+    static class Program
+    {
+        [STAThread]
+        static int Main(string[] args)
+        {
+            if (args.Length < 2)
+            {
+                Console.Error.WriteLine("ZhiBan.exe <folder> <form> [type mode date [ID] | date]");
+                return 1;
+            }
+            Common.CurrentPersonCode = "0001";
+            Common.CurrentUserName = "admin";
+            Common.CurrentUserID = 1;
+            Common.CurrentLanguage = "zh-CN";
+            foreach (var file in Directory.GetFiles(args[0], "*.csv"))
+                Data.Register(Path.GetFileNameWithoutExtension(file), LoadCsv(file));
+
+            Application.EnableVisualStyles();
+            Form form = Open(args);
+            if (form == null)
+            {
+                Console.Error.WriteLine("unknown form: " + args[1]);
+                return 1;
+            }
+            Application.Run(form);
+            foreach (var sql in Data.Statements) Console.WriteLine(sql);
+            return 0;
+        }
+
+        static Form Open(string[] args)
+        {
+            DateTime date = args.Length > 2 ? DateTime.Parse(args[args[1] == "FrmDRCollect" ? 4 : 2], CultureInfo.InvariantCulture) : DateTime.Today;
+            switch (args[1])
+            {
+                case "FrmDRList": return new FrmDRList();
+                case "FrmDRUpload": return new FrmDRUpload();
+                case "FrmBaseDataSet": return new FrmBaseDataSet();
+                case "FrmScheduleArtificial": return new FrmScheduleArtificial { m_date = date, m_operate = 1 };
+                case "FrmScheduleElectricityFees": return new FrmScheduleElectricityFees { m_date = date, m_operate = 1 };
+                case "FrmScheduleMaterial": return new FrmScheduleMaterial { m_date = date, m_operate = 1 };
+                case "FrmDRCollect":
+                    return new FrmDRCollect
+                    {
+                        m_iType = int.Parse(args[2]),
+                        m_iCollectType = int.Parse(args[3]),
+                        m_dDate = date,
+                        m_DRID = args.Length > 5 ? decimal.Parse(args[5], CultureInfo.InvariantCulture) : -1
+                    };
+                default: return null;
+            }
+        }
+
+        /// <summary>A CSV file as a table of text columns; empty fields are nulls.</summary>
+        static DataTable LoadCsv(string path)
+        {
+            var table = new DataTable(Path.GetFileNameWithoutExtension(path));
+            var lines = File.ReadAllLines(path).Where(l => l.Length > 0).ToArray();
+            if (lines.Length == 0) return table;
+            foreach (var name in lines[0].Split(',')) table.Columns.Add(name.Trim());
+            foreach (var line in lines.Skip(1))
+                table.Rows.Add(line.Split(',').Take(table.Columns.Count).Select(v => v == "" ? (object)DBNull.Value : v).ToArray());
+            return table;
+        }
+    }
+}

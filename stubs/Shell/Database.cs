@@ -1,0 +1,88 @@
+// Stand-in for the shell's database access (Common.Data), which sends T-SQL to SQL Server and its
+// stored procedures; neither can be had here. It keeps every statement it is sent, in order, and
+// answers a query from the result table registered for the procedure, function or table that the
+// statement names (the longest registered name found in it), else with an empty result.
+// Statements that change data are recorded and succeed.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.Data;
+using System.Linq;
+using System.Text.RegularExpressions;
+
+namespace TELLEVAN.DataBase
+{
+    public class Data
+    {
+        static readonly Dictionary<string, DataTable> results = new Dictionary<string, DataTable>(StringComparer.OrdinalIgnoreCase);
+        static readonly StubConnection connection = new StubConnection();
+
+        /// <summary>Every statement sent, in order.</summary>
+        public static readonly List<string> Statements = new List<string>();
+
+        /// <summary>Answers the statements that name <paramref name="name"/> with a copy of <paramref name="table"/>.</summary>
+        public static void Register(string name, DataTable table) { results[name] = table; }
+
+        public static void Reset() { results.Clear(); Statements.Clear(); Parameters.Clear(); }
+
+        static DataTable Answer(string sql)
+        {
+            Statements.Add(sql);
+            var name = results.Keys.Where(k => Regex.IsMatch(sql, @"(?<![\w])" + Regex.Escape(k) + @"(?![\w])", RegexOptions.IgnoreCase))
+                                   .OrderByDescending(k => k.Length).FirstOrDefault();
+            return name == null ? new DataTable() : results[name].Copy();
+        }
+
+        public static DataTable GetDataTable(string sql) { return Answer(sql); }
+
+        /// <summary>A query with parameters; their values are kept in <see cref="Parameters"/> beside the statement.</summary>
+        public static DataTable GetDataTable(string sql, params IDataParameter[] parameters)
+        {
+            Parameters.Add(parameters.ToDictionary(p => p.ParameterName, p => p.Value));
+            return Answer(sql);
+        }
+
+        /// <summary>The parameter values of each statement sent with parameters, in order.</summary>
+        public static readonly List<Dictionary<string, object>> Parameters = new List<Dictionary<string, object>>();
+
+        public static DataSet GetDataSet(string sql)
+        {
+            var ds = new DataSet();
+            ds.Tables.Add(Answer(sql));
+            return ds;
+        }
+
+        /// <summary>The first cell of the answer as text, or "" when the answer is empty.</summary>
+        public static string GetOneResult(string sql)
+        {
+            var t = Answer(sql);
+            return t.Rows.Count > 0 && t.Columns.Count > 0 ? Convert.ToString(t.Rows[0][0]) : "";
+        }
+
+        public static int ExecuteNonQuery(string sql) { Statements.Add(sql); return 1; }
+
+        public static bool ExecuteNonQueryMulti(ArrayList sqls)
+        {
+            foreach (var sql in sqls) Statements.Add(Convert.ToString(sql));
+            return true;
+        }
+
+        public static StubConnection GetConnection() { return connection; }
+    }
+
+    /// <summary>A connection that only keeps its state: the stand-in needs no server.</summary>
+    public class StubConnection : IDbConnection
+    {
+        public ConnectionState State { get; private set; } = ConnectionState.Closed;
+        public void Open() { State = ConnectionState.Open; }
+        public void Close() { State = ConnectionState.Closed; }
+        public string ConnectionString { get; set; } = "";
+        public int ConnectionTimeout { get { return 0; } }
+        public string Database { get { return "dbzhiban"; } }
+        public IDbTransaction BeginTransaction() { throw new NotSupportedException(); }
+        public IDbTransaction BeginTransaction(IsolationLevel il) { throw new NotSupportedException(); }
+        public void ChangeDatabase(string databaseName) { }
+        public IDbCommand CreateCommand() { throw new NotSupportedException(); }
+        public void Dispose() { Close(); }
+    }
+}
