@@ -1,7 +1,7 @@
 // Host example: does the ERP shell's part for the daily-report module and no more. It sets the
 // login values, loads the database stand-in's tables from the CSV files of a folder (one table per
 // file, named as the file; the first line holds the column names), opens one of the module's
-// screens, and prints the statements the screen sent when it closes.
+// screens, and prints each statement the screen sends.
 //
 //   ZhiBan.exe <folder> FrmDRList | FrmDRUpload | FrmBaseDataSet
 //   ZhiBan.exe <folder> FrmScheduleArtificial | FrmScheduleElectricityFees | FrmScheduleMaterial <date>
@@ -11,6 +11,7 @@ using System.Data;
 using System.Globalization;
 using System.IO;
 using System.Linq;
+using System.Text.RegularExpressions;
 using System.Windows.Forms;
 using DailyReport.DailyReport;
 using TELLEVAN.CommonClass;
@@ -32,9 +33,15 @@ namespace ZhiBan
             Common.CurrentUserName = "admin";
             Common.CurrentUserID = 1;
             Common.CurrentLanguage = "zh-CN";
-            foreach (var file in Directory.GetFiles(args[0], "*.csv"))
-                Data.Register(Path.GetFileNameWithoutExtension(file), LoadCsv(file));
+            // "<name>.csv" answers the statements that name <name>; "<name>.2.csv" and so on are the
+            // further results of the same procedure.
+            foreach (var group in Directory.GetFiles(args[0], "*.csv")
+                                           .GroupBy(f => Regex.Replace(Path.GetFileNameWithoutExtension(f), @"\.\d+$", "")))
+                Data.Register(group.Key, group.OrderBy(f => int.TryParse(Path.GetExtension(Path.GetFileNameWithoutExtension(f)).TrimStart('.'), out var n) ? n : 1)
+                                              .Select(LoadCsv).ToArray());
 
+            Console.OutputEncoding = System.Text.Encoding.UTF8;
+            Data.Sent += sql => Console.WriteLine(sql);
             Application.EnableVisualStyles();
             Form form = Open(args);
             if (form == null)
@@ -43,7 +50,6 @@ namespace ZhiBan
                 return 1;
             }
             Application.Run(form);
-            foreach (var sql in Data.Statements) Console.WriteLine(sql);
             return 0;
         }
 

@@ -26,7 +26,10 @@ namespace C1.Win.C1FlexGrid
         public string Name { get; }
         public Color BackColor { get; set; } = Color.Empty;
         public Color ForeColor { get; set; } = Color.Empty;
-        public Font Font { get; set; }
+        internal Font font;
+        /// <summary>The style's font; the default font until one is set.</summary>
+        public Font Font { get { return font ?? Control.DefaultFont; } set { font = value; } }
+        internal bool HasFont { get { return font != null; } }
         public TextAlignEnum TextAlign { get; set; } = TextAlignEnum.GeneralCenter;
         public string Format { get; set; } = "";
         public Type DataType { get; set; }
@@ -53,7 +56,7 @@ namespace C1.Win.C1FlexGrid
             var s = Add(name);
             if (basedOn != null)
             {
-                s.BackColor = basedOn.BackColor; s.ForeColor = basedOn.ForeColor; s.Font = basedOn.Font;
+                s.BackColor = basedOn.BackColor; s.ForeColor = basedOn.ForeColor; s.font = basedOn.font;
                 s.TextAlign = basedOn.TextAlign; s.Format = basedOn.Format; s.DataType = basedOn.DataType; s.Editor = basedOn.Editor;
             }
             return s;
@@ -254,8 +257,12 @@ namespace C1.Win.C1FlexGrid
             view.CellValueChanged += (s, e) =>
             {
                 if (syncing || e.RowIndex < 0 || e.ColumnIndex < 0) return;
-                this[e.RowIndex, e.ColumnIndex] = view[e.ColumnIndex, e.RowIndex].Value;
-                AfterEdit?.Invoke(this, new RowColEventArgs(e.RowIndex, e.ColumnIndex));
+                syncing = true;
+                try { this[e.RowIndex, e.ColumnIndex] = view[e.ColumnIndex, e.RowIndex].Value; }
+                finally { syncing = false; }
+                // The handlers may change the grid, which the view allows only after the edit ends.
+                var args = new RowColEventArgs(e.RowIndex, e.ColumnIndex);
+                BeginInvoke(new Action(() => { SyncView(); AfterEdit?.Invoke(this, args); }));
             };
             view.CellBeginEdit += (s, e) =>
             {
@@ -356,7 +363,7 @@ namespace C1.Win.C1FlexGrid
             var r = cells[row];
             while (r.Count <= col) r.Add(null);
             r[col] = value;
-            if (row < view.RowCount && col < view.ColumnCount) Show(row, col);
+            if (!syncing && row < view.RowCount && col < view.ColumnCount) Show(row, col);
         }
 
         void Show(int row, int col)
@@ -399,7 +406,7 @@ namespace C1.Win.C1FlexGrid
                 foreach (DataRow dr in table.Rows)
                 {
                     var r = Rows.Add().Index;
-                    for (int c = 0; c < table.Columns.Count; c++) SetCell(r, Cols.Fixed + c, dr[c] is DBNull ? null : dr[c]);
+                    for (int c = 0; c < table.Columns.Count; c++) SetCell(r, Cols.Fixed + c, dr[c]);
                 }
                 SyncView();
             }
@@ -513,11 +520,19 @@ namespace C1.Win.C1FlexGrid
             if (style == null) return;
             if (!style.BackColor.IsEmpty) target.BackColor = style.BackColor;
             if (!style.ForeColor.IsEmpty) target.ForeColor = style.ForeColor;
-            if (style.Font != null) target.Font = style.Font;
+            if (style.HasFont) target.Font = style.Font;
             var align = style.TextAlign != TextAlignEnum.GeneralCenter ? style.TextAlign
                       : Rows[row].TextAlign != TextAlignEnum.GeneralCenter ? Rows[row].TextAlign : Cols[col].TextAlign;
-            if (align != TextAlignEnum.GeneralCenter)
-                target.Alignment = (DataGridViewContentAlignment)Enum.Parse(typeof(DataGridViewContentAlignment), align.ToString().Replace("Left", "Left").Replace("Center", "Center"), false);
+            if (align != TextAlignEnum.GeneralCenter) target.Alignment = ToAlignment(align);
+        }
+
+        /// <summary>"LeftTop" … "RightBottom" (General as Left) as the view's TopLeft … BottomRight.</summary>
+        static DataGridViewContentAlignment ToAlignment(TextAlignEnum align)
+        {
+            var name = align.ToString().Replace("General", "Left");
+            int split = name.IndexOfAny("TCB".ToCharArray(), 1);
+            string horizontal = name.Substring(0, split), vertical = name.Substring(split).Replace("Center", "Middle");
+            return (DataGridViewContentAlignment)Enum.Parse(typeof(DataGridViewContentAlignment), vertical + horizontal);
         }
 
         /// <summary>Brings the view's rows, columns, sizes and frozen parts in line with the model.</summary>
@@ -527,7 +542,6 @@ namespace C1.Win.C1FlexGrid
             syncing = true;
             try
             {
-                view.CurrentCell = null;
                 view.ColumnCount = Math.Max(Cols.Count, 0);
                 view.RowCount = Cols.Count > 0 ? Rows.Count : 0;
                 for (int c = 0; c < Cols.Count; c++)

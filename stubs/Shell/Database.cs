@@ -14,24 +14,32 @@ namespace TELLEVAN.DataBase
 {
     public class Data
     {
-        static readonly Dictionary<string, DataTable> results = new Dictionary<string, DataTable>(StringComparer.OrdinalIgnoreCase);
+        static readonly Dictionary<string, DataTable[]> results = new Dictionary<string, DataTable[]>(StringComparer.OrdinalIgnoreCase);
         static readonly StubConnection connection = new StubConnection();
 
         /// <summary>Every statement sent, in order.</summary>
         public static readonly List<string> Statements = new List<string>();
 
-        /// <summary>Answers the statements that name <paramref name="name"/> with a copy of <paramref name="table"/>.</summary>
-        public static void Register(string name, DataTable table) { results[name] = table; }
+        /// <summary>Raised with each statement as it is sent.</summary>
+        public static event Action<string> Sent;
+
+        static void Keep(string sql) { Statements.Add(sql); Sent?.Invoke(sql); }
+
+        /// <summary>Answers the statements that name <paramref name="name"/> with copies of the tables
+        /// (a procedure that returns several results gets several).</summary>
+        public static void Register(string name, params DataTable[] tables) { results[name] = tables; }
 
         public static void Reset() { results.Clear(); Statements.Clear(); Parameters.Clear(); }
 
-        static DataTable Answer(string sql)
+        static DataTable[] Answers(string sql)
         {
-            Statements.Add(sql);
+            Keep(sql);
             var name = results.Keys.Where(k => Regex.IsMatch(sql, @"(?<![\w])" + Regex.Escape(k) + @"(?![\w])", RegexOptions.IgnoreCase))
                                    .OrderByDescending(k => k.Length).FirstOrDefault();
-            return name == null ? new DataTable() : results[name].Copy();
+            return name == null ? new[] { new DataTable() } : results[name].Select(t => t.Copy()).ToArray();
         }
+
+        static DataTable Answer(string sql) { return Answers(sql)[0]; }
 
         public static DataTable GetDataTable(string sql) { return Answer(sql); }
 
@@ -48,7 +56,7 @@ namespace TELLEVAN.DataBase
         public static DataSet GetDataSet(string sql)
         {
             var ds = new DataSet();
-            ds.Tables.Add(Answer(sql));
+            foreach (var table in Answers(sql)) { table.TableName = "Table" + ds.Tables.Count; ds.Tables.Add(table); }
             return ds;
         }
 
@@ -59,11 +67,11 @@ namespace TELLEVAN.DataBase
             return t.Rows.Count > 0 && t.Columns.Count > 0 ? Convert.ToString(t.Rows[0][0]) : "";
         }
 
-        public static int ExecuteNonQuery(string sql) { Statements.Add(sql); return 1; }
+        public static int ExecuteNonQuery(string sql) { Keep(sql); return 1; }
 
         public static bool ExecuteNonQueryMulti(ArrayList sqls)
         {
-            foreach (var sql in sqls) Statements.Add(Convert.ToString(sql));
+            foreach (var sql in sqls) Keep(Convert.ToString(sql));
             return true;
         }
 
