@@ -15,23 +15,44 @@ using Xunit;
 static class Ui
 {
     public static readonly List<string> Messages = new List<string>();
+    static readonly List<Func<Form, bool>> handlers = new List<Func<Form, bool>>();
     static Timer timer;
+
+    /// <summary>Hands the next shown form of type T to the action, once.</summary>
+    public static void OnForm<T>(Action<T> act) where T : Form
+    {
+        handlers.Add(f => { if (!(f is T)) return false; act((T)f); return true; });
+    }
+
+    /// <summary>Lets window messages run until the condition holds (at most 10 s).</summary>
+    public static void PumpUntil(Func<bool> condition)
+    {
+        var end = DateTime.Now.AddSeconds(10);
+        while (!condition() && DateTime.Now < end) { Application.DoEvents(); System.Threading.Thread.Sleep(10); }
+    }
 
     public static void Reset()
     {
         foreach (var f in Application.OpenForms.Cast<Form>().ToList()) f.Dispose();
         Messages.Clear();
+        handlers.Clear();
         TELLEVAN.DataBase.Data.Reset();
         timer?.Dispose();
         timer = new Timer { Interval = 50 };
         timer.Tick += (s, e) =>
         {
             foreach (var f in Application.OpenForms.Cast<Form>().ToList())
-                if (f.Visible && f.GetType().Name == "MessageBoxForm")
+            {
+                if (!f.Visible) continue;
+                if (f.GetType().Name == "MessageBoxForm")
                 {
                     Messages.Add((string)f.GetType().GetField("msgbox_text", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(f));
                     f.DialogResult = DialogResult.OK;
+                    return;
                 }
+                var handler = handlers.FirstOrDefault(h => h(f));
+                if (handler != null) { handlers.Remove(handler); return; }
+            }
         };
         timer.Start();
     }
@@ -41,10 +62,10 @@ static class Ui
         return (T)form.GetType().GetField(name, BindingFlags.NonPublic | BindingFlags.Public | BindingFlags.Instance).GetValue(form);
     }
 
-    public static void Call(object form, string handler)
+    public static void Call(object form, string handler, EventArgs args = null)
     {
         form.GetType().GetMethod(handler, BindingFlags.NonPublic | BindingFlags.Public | BindingFlags.Instance)
-            .Invoke(form, new object[] { form, EventArgs.Empty });
+            .Invoke(form, new object[] { form, args ?? EventArgs.Empty });
     }
 
     public static DataTable Table(string columns, params object[][] rows)

@@ -1,0 +1,92 @@
+using System;
+using System.Data;
+using System.Linq;
+using System.Windows.Forms;
+using C1.Win.C1FlexGrid;
+using DailyReport.DailyReport;
+using Xunit;
+using Data = TELLEVAN.DataBase.Data;
+
+public class CollectTests
+{
+    const string Columns = "类别,项目,单位,当日,当月,本年,上年,上年同期,备注,ID,ItemCode2,cFormula,cUseFormula,FormulaValue,iDecimalDigit2,bModify2,cFree3,align1,iBold1,iColSpan1";
+
+    // Three items of a day report: footage, shifts, and footage per shift as a formula.
+    static DataTable Report(string footage)
+    {
+        return Ui.Table(Columns,
+            new object[] { "钻探", "进尺", "m", footage, "", "", "", "", "", "1", "D001", "", "", "", "2", "1", "0", "0", "0", "1" },
+            new object[] { "钻探", "台班", "台班", "4", "", "", "", "", "", "2", "D002", "", "", "", "2", "1", "0", "0", "0", "1" },
+            new object[] { "钻探", "台效", "m/台班", "", "", "", "", "", "", "3", "D003", "~D001~/~D002~", "", "", "2", "0", "0", "0", "0", "1" });
+    }
+
+    static MyC1FlexGridAccess Open(int mode, decimal id)
+    {
+        var form = new FrmDRCollect { m_iType = 0, m_iCollectType = mode, m_dDate = new DateTime(2026, 12, 13), m_DRID = id };
+        form.Show();
+        return new MyC1FlexGridAccess(form);
+    }
+
+    sealed class MyC1FlexGridAccess
+    {
+        public readonly FrmDRCollect Form;
+        public MyC1FlexGridAccess(FrmDRCollect form) { Form = form; }
+        public ZhiBanCommon.MyC1FlexGrid Grid { get { return Ui.Field<ZhiBanCommon.MyC1FlexGrid>(Form, "dg1"); } }
+    }
+
+    // 汇总: the rate dialog, then the collect procedure in the background fills the grid.
+    [Fact]
+    public void CollectFillsTheGridFromTheCollectProcedure()
+    {
+        Ui.Reset();
+        Data.Register("COST_DailyReport_Value", Ui.Table("v", new object[] { "1" }));
+        Data.Register("HD_sp_DailyReport_Collect", Report(""));
+        var f = Open(1, -1);
+        Data.Register("HD_sp_DailyReport_Collect", Report("10"));
+        Ui.OnForm<FrmHUILV>(d => { Ui.Field<TextBox>(d, "txtHuiLv").Text = "6.5"; Ui.Field<Button>(d, "btnOK").PerformClick(); });
+        Ui.Field<Button>(f.Form, "btnCollect").PerformClick();
+        Ui.PumpUntil(() => Convert.ToString(f.Grid[1, "当日"]) == "10");
+
+        Assert.Equal(4, f.Grid.Rows.Count);
+        Assert.Equal("10", Convert.ToString(f.Grid[1, "当日"]));
+        Assert.Contains(Data.Statements, s => s.StartsWith("dbo.HD_sp_DailyReport_Collect @p_Date='2026-12-13 00:00:00',@p_Type=0,@p_Collect=1") && s.EndsWith("@p_HuiLv=6.5"));
+    }
+
+    // 修改: an edited value recomputes the formula rows; 保存 sends the edited value.
+    [Fact]
+    public void EditRecomputesFormulasAndSaveSendsTheValue()
+    {
+        Ui.Reset();
+        Data.Register("HD_sp_DailyReport_Collect", Report("10"), Ui.Table("memo", new object[] { "" }));
+        Data.Register("iExchangeRate", Ui.Table("rate", new object[] { "1" }));
+        Data.Register("HD_sp_DailyReport_Save", Ui.Table("id", new object[] { "7" }));
+        var f = Open(2, 5);
+
+        f.Grid[1, "当日"] = "20";
+        Ui.Call(f.Form, "dg1_AfterEdit", new RowColEventArgs(1, 4));
+        Assert.Equal("5", Convert.ToString(f.Grid[3, "当日"]));
+
+        Ui.Field<Button>(f.Form, "btnSave").PerformClick();
+        var save = Data.Statements.Single(s => s.StartsWith("dbo.HD_sp_DailyReport_Save"));
+        Assert.Contains("<ValueDetail ItemID=\"1\" iValue=\"20.00\"", save);
+        Assert.Contains("msg_saveSucess", Ui.Messages);
+    }
+
+    // 提交 is refused before the report is saved, and on a Sunday whose week adjustment is missing.
+    [Fact]
+    public void SubmitRefusesUnsavedReportsAndSundaysWithoutWeekAdjustment()
+    {
+        Ui.Reset();
+        Data.Register("HD_sp_DailyReport_Collect", Report("10"), Ui.Table("memo", new object[] { "" }));
+        Data.Register("iExchangeRate", Ui.Table("rate", new object[] { "1" }));
+        var f = Open(2, -1);
+        Ui.Call(f.Form, "btnSubmit_Click");
+        Assert.Contains("msg_FrmDRCollect_SubmitFail1", Ui.Messages);
+
+        f.Form.m_DRID = 5;
+        Data.Register("WeekDay", Ui.Table("v", new object[] { "1" }));
+        Ui.Call(f.Form, "btnSubmit_Click");
+        Assert.Contains("msg_FrmDRCollect_SubmitFail3", Ui.Messages);
+        Assert.DoesNotContain(Data.Statements, s => s.Contains("HD_sp_DailyReport_Submit"));
+    }
+}
