@@ -1,7 +1,7 @@
 // Stand-in for the shell's database access (Common.Data), which sends T-SQL to SQL Server and its
 // stored procedures; neither can be had here. It keeps every statement it is sent, in order, and
 // answers a query from the result table registered for the procedure, function or table that the
-// statement names (the longest registered name found in it), else with an empty result.
+// statement names (the registered name that comes first in it), else with an empty result.
 // Statements that change data are recorded and succeed.
 using System;
 using System.Collections;
@@ -34,8 +34,9 @@ namespace TELLEVAN.DataBase
         static DataTable[] Answers(string sql)
         {
             Keep(sql);
-            var name = results.Keys.Where(k => Regex.IsMatch(sql, @"(?<![\w])" + Regex.Escape(k) + @"(?![\w])", RegexOptions.IgnoreCase))
-                                   .OrderByDescending(k => k.Length).FirstOrDefault();
+            var name = results.Keys.Select(k => new { k, m = Regex.Match(sql, @"(?<![\w])" + Regex.Escape(k) + @"(?![\w])", RegexOptions.IgnoreCase) })
+                                   .Where(x => x.m.Success).OrderBy(x => x.m.Index).ThenByDescending(x => x.k.Length)
+                                   .Select(x => x.k).FirstOrDefault();
             return name == null ? new[] { new DataTable() } : results[name].Select(t => t.Copy()).ToArray();
         }
 
