@@ -459,9 +459,9 @@ namespace DailyReport.DailyReport
                         ((Excel._Workbook)workbook).Close(null, null, null);
                         excelApp.Application.Workbooks.Close();
                         excelApp.Quit();
-                        Marshal.ReleaseComObject(excelApp);
-                        Marshal.ReleaseComObject(workbook);
-                        Marshal.ReleaseComObject(sheet);
+                        if (Marshal.IsComObject(excelApp)) Marshal.ReleaseComObject(excelApp);
+                        if (Marshal.IsComObject(workbook)) Marshal.ReleaseComObject(workbook);
+                        if (Marshal.IsComObject(sheet)) Marshal.ReleaseComObject(sheet);
                         excelApp = null;
                         workbook = null;
                         sheet = null;

@@ -437,9 +437,9 @@ namespace DailyReport.DailyReport
                         * 使用COM对象模型里的一个非托管COM（Common Object Model）客户端
                         * Marshal类是静态类，它包含了一些在与非托管类型交互时，十分有用的方法，这个类可以控制COM组件的生命周期
                         */
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(m_objExcel);
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(m_objWorkBook);
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(m_objWorkSheet);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(m_objExcel)) System.Runtime.InteropServices.Marshal.ReleaseComObject(m_objExcel);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(m_objWorkBook)) System.Runtime.InteropServices.Marshal.ReleaseComObject(m_objWorkBook);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(m_objWorkSheet)) System.Runtime.InteropServices.Marshal.ReleaseComObject(m_objWorkSheet);
                     m_objWorkSheet = null;
                     m_objWorkBook = null;
                     m_objExcel = null;

@@ -951,9 +951,9 @@ namespace DailyReport.DailyReport
                     objWorkBook.Close(null, null, null);
                     AppExcel.Application.Workbooks.Close();
                     AppExcel.Quit();
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(AppExcel);
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(objWorkBook);
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(tempSheet);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(AppExcel)) System.Runtime.InteropServices.Marshal.ReleaseComObject(AppExcel);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(objWorkBook)) System.Runtime.InteropServices.Marshal.ReleaseComObject(objWorkBook);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(tempSheet)) System.Runtime.InteropServices.Marshal.ReleaseComObject(tempSheet);
                     AppExcel = null;
                     objWorkBook = null;
                     tempSheet = null;

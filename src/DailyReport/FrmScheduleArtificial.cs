@@ -708,9 +708,9 @@ namespace DailyReport.DailyReport
                     excel.Application.Workbooks.Close();
                     excel.Quit();
 
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(excel);
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(workBook);
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(sheet);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(excel)) System.Runtime.InteropServices.Marshal.ReleaseComObject(excel);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(workBook)) System.Runtime.InteropServices.Marshal.ReleaseComObject(workBook);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(sheet)) System.Runtime.InteropServices.Marshal.ReleaseComObject(sheet);
 
 
                     excel = null;

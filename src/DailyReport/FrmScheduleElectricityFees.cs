@@ -888,9 +888,9 @@ namespace DailyReport.DailyReport
                     excelApp.Application.Workbooks.Close();
                     excelApp.Quit();
 
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(excelApp);
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(workBook);
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(trueSheet);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(excelApp)) System.Runtime.InteropServices.Marshal.ReleaseComObject(excelApp);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(workBook)) System.Runtime.InteropServices.Marshal.ReleaseComObject(workBook);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(trueSheet)) System.Runtime.InteropServices.Marshal.ReleaseComObject(trueSheet);
                     excelApp = null;
                     workBook = null;
                     trueSheet = null;
@@ -1013,9 +1013,9 @@ namespace DailyReport.DailyReport
                     excelApp.Application.Workbooks.Close();
                     excelApp.Quit();
 
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(excelApp);
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(workBook);
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(trueSheet);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(excelApp)) System.Runtime.InteropServices.Marshal.ReleaseComObject(excelApp);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(workBook)) System.Runtime.InteropServices.Marshal.ReleaseComObject(workBook);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(trueSheet)) System.Runtime.InteropServices.Marshal.ReleaseComObject(trueSheet);
                     excelApp = null;
                     workBook = null;
                     trueSheet = null;

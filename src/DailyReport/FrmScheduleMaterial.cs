@@ -1479,9 +1479,9 @@ namespace DailyReport.DailyReport
                     objWorkBk.Close( null, null, null );
                     objApp.Application.Workbooks.Close();
                     objApp.Quit();
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject( objApp );
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject( objWorkBk );  //获取EXCEL的运行状态 可能有时只设置xlApp=null并没有关闭EXCEL.EXE进程
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject( objWorkSheet );
+                    if (System.Runtime.InteropServices.Marshal.IsComObject( objApp )) System.Runtime.InteropServices.Marshal.ReleaseComObject( objApp );
+                    if (System.Runtime.InteropServices.Marshal.IsComObject( objWorkBk )) System.Runtime.InteropServices.Marshal.ReleaseComObject( objWorkBk );  //获取EXCEL的运行状态 可能有时只设置xlApp=null并没有关闭EXCEL.EXE进程
+                    if (System.Runtime.InteropServices.Marshal.IsComObject( objWorkSheet )) System.Runtime.InteropServices.Marshal.ReleaseComObject( objWorkSheet );
                     objApp = null;
                     objWorkBk = null;
                     objWorkSheet = null;
@@ -1628,9 +1628,9 @@ namespace DailyReport.DailyReport
                     objWorkBk.Close( null, null, null );
                     objApp.Application.Workbooks.Close();
                     objApp.Quit();
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject( objApp );
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject( objWorkBk );  //获取EXCEL的运行状态 可能有时只设置xlApp=null并没有关闭EXCEL.EXE进程
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject( objWorkSheet );
+                    if (System.Runtime.InteropServices.Marshal.IsComObject( objApp )) System.Runtime.InteropServices.Marshal.ReleaseComObject( objApp );
+                    if (System.Runtime.InteropServices.Marshal.IsComObject( objWorkBk )) System.Runtime.InteropServices.Marshal.ReleaseComObject( objWorkBk );  //获取EXCEL的运行状态 可能有时只设置xlApp=null并没有关闭EXCEL.EXE进程
+                    if (System.Runtime.InteropServices.Marshal.IsComObject( objWorkSheet )) System.Runtime.InteropServices.Marshal.ReleaseComObject( objWorkSheet );
                     objApp = null;
                     objWorkBk = null;
                     objWorkSheet = null;
@@ -2175,9 +2175,9 @@ namespace DailyReport.DailyReport
                     objWorkBook.Close( null, null, null );
                     AppExcel.Application.Workbooks.Close();
                     AppExcel.Quit();
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject( AppExcel );
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject( objWorkBook );  //获取EXCEL的运行状态 可能有时只设置xlApp=null并没有关闭EXCEL.EXE进程
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject( tempSheet );
+                    if (System.Runtime.InteropServices.Marshal.IsComObject( AppExcel )) System.Runtime.InteropServices.Marshal.ReleaseComObject( AppExcel );
+                    if (System.Runtime.InteropServices.Marshal.IsComObject( objWorkBook )) System.Runtime.InteropServices.Marshal.ReleaseComObject( objWorkBook );  //获取EXCEL的运行状态 可能有时只设置xlApp=null并没有关闭EXCEL.EXE进程
+                    if (System.Runtime.InteropServices.Marshal.IsComObject( tempSheet )) System.Runtime.InteropServices.Marshal.ReleaseComObject( tempSheet );
                     AppExcel = null;
                     objWorkBook = null;
                     tempSheet = null;

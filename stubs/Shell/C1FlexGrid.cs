@@ -487,9 +487,32 @@ namespace C1.Win.C1FlexGrid
 
         public void AutoSizeRows() { SyncView(); }
 
+        /// <summary>Writes the cells as a new sheet of the workbook (made when the file is missing), with NPOI.</summary>
         public void SaveExcel(string fileName, string sheetName, FileFlags flags)
         {
-            throw new NotSupportedException("SaveExcel: the Excel stand-in writes workbooks.");
+            NPOI.SS.UserModel.IWorkbook book;
+            if (System.IO.File.Exists(fileName))
+                using (var stream = System.IO.File.OpenRead(fileName)) book = NPOI.SS.UserModel.WorkbookFactory.Create(stream);
+            else
+                book = fileName.EndsWith(".xlsx", StringComparison.OrdinalIgnoreCase) ? (NPOI.SS.UserModel.IWorkbook)new NPOI.XSSF.UserModel.XSSFWorkbook() : new NPOI.HSSF.UserModel.HSSFWorkbook();
+            var sheet = book.CreateSheet(sheetName);
+            bool fixedCells = (flags & FileFlags.IncludeFixedCells) != 0, visibleOnly = (flags & FileFlags.VisibleOnly) != 0;
+            int target = 0;
+            for (int r = fixedCells ? 0 : Rows.Fixed; r < Rows.Count; r++)
+            {
+                if (visibleOnly && !Rows[r].Visible) continue;
+                var row = sheet.CreateRow(target++);
+                int column = 0;
+                for (int c = fixedCells ? 0 : Cols.Fixed; c < Cols.Count; c++)
+                {
+                    if (visibleOnly && !Cols[c].Visible) continue;
+                    var cell = row.CreateCell(column++);
+                    var value = Format(r, c);
+                    if (value is double || value is decimal || value is int || value is long || value is float) cell.SetCellValue(Convert.ToDouble(value));
+                    else if (value != null && !(value is DBNull)) cell.SetCellValue(Convert.ToString(value));
+                }
+            }
+            using (var stream = System.IO.File.Create(fileName)) book.Write(stream);
         }
 
         bool CanEdit(int row, int col)

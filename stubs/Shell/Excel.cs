@@ -185,9 +185,9 @@ namespace Microsoft.Office.Interop.Excel
         }
 
         public Application Application { get { return Book.Application; } }
-        public Range Cells { get { return new Range(this, 0, 0, int.MaxValue, int.MaxValue); } }
-        public Range Rows { get { return Cells; } }
-        public Range Columns { get { return Cells; } }
+        public Range Cells { get { return new Range(this, 0, 0, 65535, 255); } }
+        public Range Rows { get { return Cells.Rows; } }
+        public Range Columns { get { return Cells.Columns; } }
 
         public Range UsedRange
         {
@@ -203,16 +203,19 @@ namespace Microsoft.Office.Interop.Excel
         public Range get_Range(object cell1, object cell2 = null)
         {
             var a = ToRange(cell1);
-            var b = cell2 == null ? a : ToRange(cell2);
+            var b = cell2 == null || cell2 is System.Reflection.Missing ? a : ToRange(cell2);
             return new Range(this, Math.Min(a.r1, b.r1), Math.Min(a.c1, b.c1), Math.Max(a.r2, b.r2), Math.Max(a.c2, b.c2));
         }
 
+        /// <summary>A cell or block given as "A1", "A1:D5" or a Range.</summary>
         Range ToRange(object cell)
         {
             var range = cell as Range;
             if (range != null) return range;
-            var address = new CellReference(Convert.ToString(cell).Split(':')[0]);
-            return new Range(this, address.Row, address.Col, address.Row, address.Col);
+            var parts = Convert.ToString(cell).Split(':');
+            var a = new CellReference(parts[0]);
+            var b = new CellReference(parts[parts.Length - 1]);
+            return new Range(this, Math.Min(a.Row, b.Row), Math.Min(a.Col, b.Col), Math.Max(a.Row, b.Row), Math.Max(a.Col, b.Col));
         }
     }
 
@@ -220,7 +223,11 @@ namespace Microsoft.Office.Interop.Excel
     {
         readonly Worksheet sheet;
         internal readonly int r1, c1, r2, c2;
-        internal Range(Worksheet sheet, int r1, int c1, int r2, int c2) { this.sheet = sheet; this.r1 = r1; this.c1 = c1; this.r2 = r2; this.c2 = c2; }
+        readonly bool columns;
+        internal Range(Worksheet sheet, int r1, int c1, int r2, int c2, bool columns = false)
+        {
+            this.sheet = sheet; this.r1 = r1; this.c1 = c1; this.r2 = r2; this.c2 = c2; this.columns = columns;
+        }
 
         /// <summary>A cell by 1-based row and column, relative to this range.</summary>
         public object this[object row, object column]
@@ -267,14 +274,14 @@ namespace Microsoft.Office.Interop.Excel
 
         public object Value { get { return Value2; } set { Value2 = value; } }
         public object Text { get { return new DataFormatter().FormatCellValue(Cell(false)); } }
-        public Range Rows { get { return this; } }
-        public Range Columns { get { return this; } }
-        public Range EntireColumn { get { return this; } }
+        public Range Rows { get { return new Range(sheet, r1, c1, r2, c2); } }
+        public Range Columns { get { return new Range(sheet, r1, c1, r2, c2, true); } }
+        public Range EntireColumn { get { return Columns; } }
         public int Row { get { return r1 + 1; } }
         public int Column { get { return c1 + 1; } }
 
-        /// <summary>Rows.Count and Columns.Count of the range.</summary>
-        public int Count { get { return r2 - r1 + 1; } }
+        /// <summary>The number of rows, or of columns when reached through Columns.</summary>
+        public int Count { get { return columns ? c2 - c1 + 1 : r2 - r1 + 1; } }
 
         public bool MergeCells
         {

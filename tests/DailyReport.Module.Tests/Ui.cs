@@ -24,6 +24,19 @@ static class Ui
         handlers.Add(f => { if (!(f is T)) return false; act((T)f); return true; });
     }
 
+    /// <summary>Answers the next file dialog with the path, through its own name box and button.</summary>
+    public static void OnFileDialog(string path)
+    {
+        handlers.Add(f =>
+        {
+            var owner = f.GetType().Name == "DialogForm" ? f.GetType().GetField("owner", BindingFlags.NonPublic | BindingFlags.Instance)?.GetValue(f) as FileDialog : null;
+            if (owner == null) return false;
+            ((ComboBox)typeof(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(owner)).Text = path;
+            ((Button)typeof(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(owner)).PerformClick();
+            return true;
+        });
+    }
+
     /// <summary>Lets window messages run until the condition holds (at most 10 s).</summary>
     public static void PumpUntil(Func<bool> condition)
     {
