@@ -75,9 +75,7 @@ namespace Microsoft.Office.Interop.Excel
             object writeResPassword = null, object ignoreReadOnlyRecommended = null, object origin = null, object delimiter = null,
             object editable = null, object notify = null, object converter = null, object addToMru = null, object local = null, object corruptLoad = null)
         {
-            IWorkbook book;
-            using (var stream = File.OpenRead(fileName)) book = WorkbookFactory.Create(stream);
-            return Track(new Workbook(app, book, fileName));
+            return Track(new Workbook(app, Load(fileName), fileName));
         }
 
         /// <summary>A new workbook, or a copy of the template file when one is named.</summary>
@@ -85,14 +83,45 @@ namespace Microsoft.Office.Interop.Excel
         {
             var path = template as string;
             if (!string.IsNullOrEmpty(path) && File.Exists(path))
-            {
-                IWorkbook copy;
-                using (var stream = File.OpenRead(path)) copy = WorkbookFactory.Create(stream);
-                return Track(new Workbook(app, copy, null));
-            }
+                return Track(new Workbook(app, Load(path), null));
             var book = new HSSFWorkbook();
             book.CreateSheet("Sheet1");
             return Track(new Workbook(app, book, null));
+        }
+
+        /// <summary>An .xls or .xlsx workbook, or an XML Spreadsheet 2003 file (its cells, sheets and merges).</summary>
+        static IWorkbook Load(string path)
+        {
+            if (!File.ReadAllText(path).TrimStart().StartsWith("<?xml"))
+                using (var stream = File.OpenRead(path)) return WorkbookFactory.Create(stream);
+            System.Xml.Linq.XNamespace ss = "urn:schemas-microsoft-com:office:spreadsheet";
+            var book = new HSSFWorkbook();
+            foreach (var worksheet in System.Xml.Linq.XDocument.Load(path).Root.Elements(ss + "Worksheet"))
+            {
+                var sheet = book.CreateSheet((string)worksheet.Attribute(ss + "Name") ?? "Sheet" + (book.NumberOfSheets + 1));
+                int r = -1;
+                foreach (var row in System.Xml.Linq.Extensions.Elements(worksheet.Elements(ss + "Table"), ss + "Row"))
+                {
+                    r = row.Attribute(ss + "Index") != null ? (int)row.Attribute(ss + "Index") - 1 : r + 1;
+                    var target = sheet.CreateRow(r);
+                    int c = -1;
+                    foreach (var cell in row.Elements(ss + "Cell"))
+                    {
+                        c = cell.Attribute(ss + "Index") != null ? (int)cell.Attribute(ss + "Index") - 1 : c + 1;
+                        var data = cell.Element(ss + "Data");
+                        var created = target.CreateCell(c);
+                        double number;
+                        if (data != null && (string)data.Attribute(ss + "Type") == "Number" && double.TryParse(data.Value, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture, out number))
+                            created.SetCellValue(number);
+                        else if (data != null) created.SetCellValue(data.Value);
+                        int across = (int?)cell.Attribute(ss + "MergeAcross") ?? 0, down = (int?)cell.Attribute(ss + "MergeDown") ?? 0;
+                        if (across > 0 || down > 0) sheet.AddMergedRegion(new CellRangeAddress(r, r + down, c, c + across));
+                        c += across;
+                    }
+                }
+            }
+            if (book.NumberOfSheets == 0) book.CreateSheet("Sheet1");
+            return book;
         }
 
         Workbook Track(Workbook book) { open.Add(book); app.ActiveWindow.Sheet = (Worksheet)book.ActiveSheet; return book; }
