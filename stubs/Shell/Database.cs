@@ -23,13 +23,13 @@ namespace TELLEVAN.DataBase
         /// <summary>Raised with each statement as it is sent.</summary>
         public static event Action<string> Sent;
 
-        static void Keep(string sql) { Statements.Add(sql); Sent?.Invoke(sql); }
+        static void Keep(string sql) { lock (Statements) Statements.Add(sql); Sent?.Invoke(sql); }
 
         /// <summary>Answers the statements that name <paramref name="name"/> with copies of the tables
         /// (a procedure that returns several results gets several).</summary>
         public static void Register(string name, params DataTable[] tables) { results[name] = tables; }
 
-        public static void Reset() { results.Clear(); Statements.Clear(); Parameters.Clear(); }
+        public static void Reset() { results.Clear(); lock (Statements) Statements.Clear(); Parameters.Clear(); }
 
         static DataTable[] Answers(string sql)
         {

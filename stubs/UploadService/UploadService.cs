@@ -29,24 +29,43 @@ public static class UploadService
     public static int Main(string[] args)
     {
         if (args.Length < 2) { Console.Error.WriteLine("UploadService.exe <port> <folder>"); return 1; }
-        var listener = new HttpListener();
-        listener.Prefixes.Add("http://127.0.0.1:" + args[0] + "/");
-        listener.Start();
+        var listener = Start(int.Parse(args[0]));
         Console.WriteLine("listening on 127.0.0.1:" + args[0] + ", storing under " + Path.GetFullPath(args[1]));
-        while (true)
+        Serve(listener, args[1]);
+        return 0;
+    }
+
+    /// <summary>Listens on the loopback port.</summary>
+    public static HttpListener Start(int port)
+    {
+        var listener = new HttpListener();
+        listener.Prefixes.Add("http://127.0.0.1:" + port + "/");
+        listener.Start();
+        return listener;
+    }
+
+    /// <summary>Answers the calls that arrive, each on its own thread, until the listener stops.</summary>
+    public static void Serve(HttpListener listener, string folder)
+    {
+        while (listener.IsListening)
         {
             var context = listener.GetContext();
-            string answer;
-            using (var reader = new StreamReader(context.Request.InputStream, Encoding.UTF8))
-                answer = Answer(reader.ReadToEnd(), args[1]);
-            Console.WriteLine(context.Request.Url.AbsolutePath + " -> " + answer);
-            var body = Encoding.UTF8.GetBytes(new XDocument(new XElement(Soap + "Envelope", new XAttribute(XNamespace.Xmlns + "soap", Soap),
-                new XElement(Soap + "Body", new XElement(Ns + "ERP2BWResponse", new XElement(Ns + "ERP2BWResult", answer))))).ToString());
-            context.Response.ContentType = "text/xml; charset=utf-8";
-            context.Response.ContentLength64 = body.Length;
-            context.Response.OutputStream.Write(body, 0, body.Length);
-            context.Response.Close();
+            new System.Threading.Thread(() => Reply(context, folder)) { IsBackground = true }.Start();
         }
+    }
+
+    static void Reply(HttpListenerContext context, string folder)
+    {
+        string answer;
+        using (var reader = new StreamReader(context.Request.InputStream, Encoding.UTF8))
+            answer = Answer(reader.ReadToEnd(), folder);
+        Console.WriteLine(context.Request.Url.AbsolutePath + " -> " + answer);
+        var body = Encoding.UTF8.GetBytes(new XDocument(new XElement(Soap + "Envelope", new XAttribute(XNamespace.Xmlns + "soap", Soap),
+            new XElement(Soap + "Body", new XElement(Ns + "ERP2BWResponse", new XElement(Ns + "ERP2BWResult", answer))))).ToString());
+        context.Response.ContentType = "text/xml; charset=utf-8";
+        context.Response.ContentLength64 = body.Length;
+        context.Response.OutputStream.Write(body, 0, body.Length);
+        context.Response.Close();
     }
 
     /// <summary>Stores the files of one ERP2BW call under the folder and answers "1", else "code|text".</summary>

@@ -38,55 +38,65 @@ public class CollectTests
     [Fact]
     public void CollectFillsTheGridFromTheCollectProcedure()
     {
-        Ui.Reset();
-        Data.Register("COST_DailyReport_Value", Ui.Table("v", new object[] { "1" }));
-        Data.Register("HD_sp_DailyReport_Collect", Report(""));
-        var f = Open(1, -1);
-        Data.Register("HD_sp_DailyReport_Collect", Report("10"));
-        Ui.OnForm<FrmHUILV>(d => { Ui.Field<TextBox>(d, "txtHuiLv").Text = "6.5"; Ui.Field<Button>(d, "btnOK").PerformClick(); });
-        Ui.Field<Button>(f.Form, "btnCollect").PerformClick();
-        Ui.PumpUntil(() => Convert.ToString(f.Grid[1, "当日"]) == "10");
+        Ui.Run(() =>
+        {
+            Ui.Reset();
+            Data.Register("COST_DailyReport_Value", Ui.Table("v", new object[] { "1" }));
+            Data.Register("HD_sp_DailyReport_Collect", Report(""));
+            var f = Open(1, -1);
+            Data.Register("HD_sp_DailyReport_Collect", Report("10"));
+            Ui.OnForm<FrmHUILV>(d => { Ui.Field<TextBox>(d, "txtHuiLv").Text = "6.5"; Ui.Field<Button>(d, "btnOK").PerformClick(); });
+            Ui.Field<Button>(f.Form, "btnCollect").PerformClick();
+            Ui.PumpUntil(() => Convert.ToString(f.Grid[1, "当日"]) == "10");
 
-        Assert.Equal(4, f.Grid.Rows.Count);
-        Assert.Equal("10", Convert.ToString(f.Grid[1, "当日"]));
-        Assert.Contains(Data.Statements, s => s.StartsWith("dbo.HD_sp_DailyReport_Collect @p_Date='2026-12-13 00:00:00',@p_Type=0,@p_Collect=1") && s.EndsWith("@p_HuiLv=6.5"));
+            Assert.Equal(4, f.Grid.Rows.Count);
+            Assert.Equal("10", Convert.ToString(f.Grid[1, "当日"]));
+            Assert.Contains(Ui.Sent(), s => s.StartsWith("dbo.HD_sp_DailyReport_Collect @p_Date='2026-12-13 00:00:00',@p_Type=0,@p_Collect=1") && s.EndsWith("@p_HuiLv=6.5"));
+            Assert.True(Ui.NoMessageBoxOpen());
+        });
     }
 
     // 修改: an edited value recomputes the formula rows; 保存 sends the edited value.
     [Fact]
     public void EditRecomputesFormulasAndSaveSendsTheValue()
     {
-        Ui.Reset();
-        Data.Register("HD_sp_DailyReport_Collect", Report("10"), Ui.Table("memo", new object[] { "" }));
-        Data.Register("iExchangeRate", Ui.Table("rate", new object[] { "1" }));
-        Data.Register("HD_sp_DailyReport_Save", Ui.Table("id", new object[] { "7" }));
-        var f = Open(2, 5);
+        Ui.Run(() =>
+        {
+            Ui.Reset();
+            Data.Register("HD_sp_DailyReport_Collect", Report("10"), Ui.Table("memo", new object[] { "" }));
+            Data.Register("iExchangeRate", Ui.Table("rate", new object[] { "1" }));
+            Data.Register("HD_sp_DailyReport_Save", Ui.Table("id", new object[] { "7" }));
+            var f = Open(2, 5);
 
-        f.Grid[1, "当日"] = "20";
-        Ui.Call(f.Form, "dg1_AfterEdit", new RowColEventArgs(1, 4));
-        Assert.Equal("5", Convert.ToString(f.Grid[3, "当日"]));
+            f.Grid[1, "当日"] = "20";
+            Ui.Call(f.Form, "dg1_AfterEdit", new RowColEventArgs(1, 4));
+            Assert.Equal("5", Convert.ToString(f.Grid[3, "当日"]));
 
-        Ui.Field<Button>(f.Form, "btnSave").PerformClick();
-        var save = Data.Statements.Single(s => s.StartsWith("dbo.HD_sp_DailyReport_Save"));
-        Assert.Contains("<ValueDetail ItemID=\"1\" iValue=\"20.00\"", save);
-        Assert.Contains("msg_saveSucess", Ui.Messages);
+            Ui.Field<Button>(f.Form, "btnSave").PerformClick();
+            var save = Ui.Sent().Single(s => s.StartsWith("dbo.HD_sp_DailyReport_Save"));
+            Assert.Contains("<ValueDetail ItemID=\"1\" iValue=\"20.00\"", save);
+            Assert.Contains("msg_saveSucess", Ui.Messages);
+        });
     }
 
     // 提交 is refused before the report is saved, and on a Sunday whose week adjustment is missing.
     [Fact]
     public void SubmitRefusesUnsavedReportsAndSundaysWithoutWeekAdjustment()
     {
-        Ui.Reset();
-        Data.Register("HD_sp_DailyReport_Collect", Report("10"), Ui.Table("memo", new object[] { "" }));
-        Data.Register("iExchangeRate", Ui.Table("rate", new object[] { "1" }));
-        var f = Open(2, -1);
-        Ui.Call(f.Form, "btnSubmit_Click");
-        Assert.Contains("msg_FrmDRCollect_SubmitFail1", Ui.Messages);
+        Ui.Run(() =>
+        {
+            Ui.Reset();
+            Data.Register("HD_sp_DailyReport_Collect", Report("10"), Ui.Table("memo", new object[] { "" }));
+            Data.Register("iExchangeRate", Ui.Table("rate", new object[] { "1" }));
+            var f = Open(2, -1);
+            Ui.Call(f.Form, "btnSubmit_Click");
+            Assert.Contains("msg_FrmDRCollect_SubmitFail1", Ui.Messages);
 
-        f.Form.m_DRID = 5;
-        Data.Register("WeekDay", Ui.Table("v", new object[] { "1" }));
-        Ui.Call(f.Form, "btnSubmit_Click");
-        Assert.Contains("msg_FrmDRCollect_SubmitFail3", Ui.Messages);
-        Assert.DoesNotContain(Data.Statements, s => s.Contains("HD_sp_DailyReport_Submit"));
+            f.Form.m_DRID = 5;
+            Data.Register("WeekDay", Ui.Table("v", new object[] { "1" }));
+            Ui.Call(f.Form, "btnSubmit_Click");
+            Assert.Contains("msg_FrmDRCollect_SubmitFail3", Ui.Messages);
+            Assert.DoesNotContain(Ui.Sent(), s => s.Contains("HD_sp_DailyReport_Submit"));
+        });
     }
 }

@@ -22,54 +22,60 @@ public class ExcelTests
     [Fact]
     public void BatchImportSendsTheWorkbooksValues()
     {
-        Ui.Reset();
-        var path = TempFile("history.xls");
-        var book = new HSSFWorkbook();
-        var sheet = book.CreateSheet("日报");
-        var rows = new[] { new object[] { "项目", "进尺", "台班" }, new object[] { "项目", "D001", "D002" }, new object[] { "项目", "m", "台班" },
-                           new object[] { "20261201", 10.0, 4.0 }, new object[] { "20261202", 12.5, "5" } };
-        for (int r = 0; r < rows.Length; r++)
-            for (int c = 0; c < 3; c++)
-            {
-                var cell = (sheet.GetRow(r) ?? sheet.CreateRow(r)).CreateCell(c);
-                if (rows[r][c] is double) cell.SetCellValue((double)rows[r][c]); else cell.SetCellValue((string)rows[r][c]);
-            }
-        using (var stream = File.Create(path)) book.Write(stream);
-        Data.Register("HD_sp_DailyReport_BatchImportSave", Ui.Table("result", new object[] { "" }));
+        Ui.Run(() =>
+        {
+            Ui.Reset();
+            var path = TempFile("history.xls");
+            var book = new HSSFWorkbook();
+            var sheet = book.CreateSheet("日报");
+            var rows = new[] { new object[] { "项目", "进尺", "台班" }, new object[] { "项目", "D001", "D002" }, new object[] { "项目", "m", "台班" },
+                               new object[] { "20261201", 10.0, 4.0 }, new object[] { "20261202", 12.5, "5" } };
+            for (int r = 0; r < rows.Length; r++)
+                for (int c = 0; c < 3; c++)
+                {
+                    var cell = (sheet.GetRow(r) ?? sheet.CreateRow(r)).CreateCell(c);
+                    if (rows[r][c] is double) cell.SetCellValue((double)rows[r][c]); else cell.SetCellValue((string)rows[r][c]);
+                }
+            using (var stream = File.Create(path)) book.Write(stream);
+            Data.Register("HD_sp_DailyReport_BatchImportSave", Ui.Table("result", new object[] { "" }));
 
-        var app = new Excel.ApplicationClass();
-        var workbook = app.Workbooks.Open(path);
-        var first = (Excel.Worksheet)workbook.Worksheets[1];
-        var answer = (string)typeof(FrmDRList).GetMethod("BatchImportDR_Click", BindingFlags.NonPublic | BindingFlags.Static)
-            .Invoke(null, new object[] { app, workbook, first, 3 });
+            var app = new Excel.ApplicationClass();
+            var workbook = app.Workbooks.Open(path);
+            var first = (Excel.Worksheet)workbook.Worksheets[1];
+            var answer = (string)typeof(FrmDRList).GetMethod("BatchImportDR_Click", BindingFlags.NonPublic | BindingFlags.Static)
+                .Invoke(null, new object[] { app, workbook, first, 3 });
 
-        Assert.Equal("msg_FrmDRList_BatchImportMsg5", answer);
-        var save = Data.Statements.Single(s => s.StartsWith("dbo.HD_sp_DailyReport_BatchImportSave"));
-        Assert.Contains("<ValueDetail rowIndex=\"4\" sDailyDate=\"20261201\" DailyDate=\"2026-12-01 00:00:00\" ItemCode=\"D001\" iValue=\"10\" />", save);
-        Assert.Contains("<ValueDetail rowIndex=\"5\" sDailyDate=\"20261202\" DailyDate=\"2026-12-02 00:00:00\" ItemCode=\"D002\" iValue=\"5\" />", save);
-        Assert.Contains("<ItemCodes>D001,D002</ItemCodes>", save);
-        Assert.EndsWith(",@P_PersonID=3", save);
+            Assert.Equal("msg_FrmDRList_BatchImportMsg5", answer);
+            var save = Ui.Sent().Single(s => s.StartsWith("dbo.HD_sp_DailyReport_BatchImportSave"));
+            Assert.Contains("<ValueDetail rowIndex=\"4\" sDailyDate=\"20261201\" DailyDate=\"2026-12-01 00:00:00\" ItemCode=\"D001\" iValue=\"10\" />", save);
+            Assert.Contains("<ValueDetail rowIndex=\"5\" sDailyDate=\"20261202\" DailyDate=\"2026-12-02 00:00:00\" ItemCode=\"D002\" iValue=\"5\" />", save);
+            Assert.Contains("<ItemCodes>D001,D002</ItemCodes>", save);
+            Assert.EndsWith(",@P_PersonID=3", save);
+        });
     }
 
     // The staff schedule's preview 导出 writes the grid's departments and headcounts into a workbook.
     [Fact]
     public void ScheduleExportWritesTheGridsValues()
     {
-        Ui.Reset();
-        Data.Register("HD_sp_DailyReport_GetScheduleArtificial", Ui.Table("车间部门,生产工人人数,非生产工人人数,合计,部门编号,是否隐藏",
-            new object[] { "钻探一队", "12", "3", "15", "001", "1" }, new object[] { "钻探二队", "8", "2", "10", "002", "1" }));
-        var form = new FrmScheduleArtificial { m_date = new DateTime(2026, 12, 13), m_operate = 2 };
-        form.Show();
-        var path = TempFile("人员附表.xls");
-        Ui.OnFileDialog(path);
-        Ui.Field<Button>(form, "btnExport").PerformClick();
+        Ui.Run(() =>
+        {
+            Ui.Reset();
+            Data.Register("HD_sp_DailyReport_GetScheduleArtificial", Ui.Table("车间部门,生产工人人数,非生产工人人数,合计,部门编号,是否隐藏",
+                new object[] { "钻探一队", "12", "3", "15", "001", "1" }, new object[] { "钻探二队", "8", "2", "10", "002", "1" }));
+            var form = new FrmScheduleArtificial { m_date = new DateTime(2026, 12, 13), m_operate = 2 };
+            form.Show();
+            var path = TempFile("人员附表.xls");
+            Ui.OnFileDialog(path);
+            Ui.Field<Button>(form, "btnExport").PerformClick();
 
-        HSSFWorkbook book;
-        using (var stream = File.OpenRead(path)) book = new HSSFWorkbook(stream);
-        var sheet = book.GetSheet("人员附表");
-        Assert.Equal("车间部门", sheet.GetRow(0).GetCell(0).StringCellValue);
-        Assert.Equal("钻探二队", sheet.GetRow(2).GetCell(0).StringCellValue);
-        Assert.Equal(8, sheet.GetRow(2).GetCell(1).NumericCellValue);
-        Assert.Equal(10, sheet.GetRow(2).GetCell(3).NumericCellValue);
+            HSSFWorkbook book;
+            using (var stream = File.OpenRead(path)) book = new HSSFWorkbook(stream);
+            var sheet = book.GetSheet("人员附表");
+            Assert.Equal("车间部门", sheet.GetRow(0).GetCell(0).StringCellValue);
+            Assert.Equal("钻探二队", sheet.GetRow(2).GetCell(0).StringCellValue);
+            Assert.Equal(8, sheet.GetRow(2).GetCell(1).NumericCellValue);
+            Assert.Equal(10, sheet.GetRow(2).GetCell(3).NumericCellValue);
+        });
     }
 }

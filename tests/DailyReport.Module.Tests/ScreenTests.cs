@@ -10,44 +10,50 @@ public class ScreenTests
     [Fact]
     public void DayListQueryAndDayClickFillTheGrids()
     {
-        Ui.Reset();
-        Data.Register("GETDATE", Ui.Table("d", new object[] { "2026-12-14" }));
-        Data.Register("HD_sp_DailyReport_GetDRList_Left", Ui.Table("日期,星期,状态,日报表状态编号,星期中文",
-            new object[] { "2026-12-13", "Sun", "已提交", "3", "星期日" }, new object[] { "2026-12-14", "Mon", "未汇总", "0", "星期一" }));
-        Data.Register("COST_DailyReport_Value", Ui.Table("ID,类型编号,类型,状态编号,状态", new object[] { "5", "0", "日报表", "3", "已提交" }));
-        var form = new FrmDRList();
-        form.Show();
-        Ui.Field<Button>(form, "btnQuery").PerformClick();
+        Ui.Run(() =>
+        {
+            Ui.Reset();
+            Data.Register("GETDATE", Ui.Table("d", new object[] { "2026-12-14" }));
+            Data.Register("HD_sp_DailyReport_GetDRList_Left", Ui.Table("日期,星期,状态,日报表状态编号,星期中文",
+                new object[] { "2026-12-13", "Sun", "已提交", "3", "星期日" }, new object[] { "2026-12-14", "Mon", "未汇总", "0", "星期一" }));
+            Data.Register("COST_DailyReport_Value", Ui.Table("ID,类型编号,类型,状态编号,状态", new object[] { "5", "0", "日报表", "3", "已提交" }));
+            var form = new FrmDRList();
+            form.Show();
+            Ui.Field<Button>(form, "btnQuery").PerformClick();
 
-        var left = Ui.Field<ZhiBanCommon.MyC1FlexGrid>(form, "dgLeft");
-        Assert.Equal(3, left.Rows.Count);
-        Assert.Equal("2026-12-14", left[2, "日期"]);
-        Assert.Contains(Data.Statements, s => s.StartsWith("dbo.HD_sp_DailyReport_GetDRList_Left @p_BeginDate='2026-12-01',@p_EndDate='2026-12-14'"));
+            var left = Ui.Field<ZhiBanCommon.MyC1FlexGrid>(form, "dgLeft");
+            Assert.Equal(3, left.Rows.Count);
+            Assert.Equal("2026-12-14", left[2, "日期"]);
+            Assert.Contains(Ui.Sent(), s => s.StartsWith("dbo.HD_sp_DailyReport_GetDRList_Left @p_BeginDate='2026-12-01',@p_EndDate='2026-12-14'"));
 
-        left.Select(1, 2);
-        Ui.Call(form, "dgLeft_Click");
-        var right = Ui.Field<ZhiBanCommon.MyC1FlexGrid>(form, "dgRight");
-        Assert.Equal("日报表", right[1, "类型"]);
-        Assert.Contains("DailyDate='2026-12-13 00:00:00'", Data.Statements.Last());
+            left.Select(1, 2);
+            Ui.Call(form, "dgLeft_Click");
+            var right = Ui.Field<ZhiBanCommon.MyC1FlexGrid>(form, "dgRight");
+            Assert.Equal("日报表", right[1, "类型"]);
+            Assert.Contains("DailyDate='2026-12-13 00:00:00'", Ui.Sent().Last());
+        });
     }
 
     // 保存 deletes the stored values and inserts the grid's, percentages divided back by 100.
     [Fact]
     public void BaseDataSaveSendsDeleteAndInserts()
     {
-        Ui.Reset();
-        Data.Register("COST_BaseItem", Ui.Table("cCode,名称,单位,数据,备注,类型,itype,小数位",
-            new object[] { "A01", "进尺", "m", "12.5", "", "日报", "2", "2" }, new object[] { "A02", "回收率", "%", "95", "x", "日报", "2", "2" }));
-        var form = new FrmBaseDataSet();
-        form.Show();
-        var grid = Ui.Field<ZhiBanCommon.MyC1FlexGrid>(form, "dg1");
-        grid[1, "数据"] = "20";
-        Data.Statements.Clear();
-        Ui.Field<Button>(form, "btnSave").PerformClick();
+        Ui.Run(() =>
+        {
+            Ui.Reset();
+            Data.Register("COST_BaseItem", Ui.Table("cCode,名称,单位,数据,备注,类型,itype,小数位",
+                new object[] { "A01", "进尺", "m", "12.5", "", "日报", "2", "2" }, new object[] { "A02", "回收率", "%", "95", "x", "日报", "2", "2" }));
+            var form = new FrmBaseDataSet();
+            form.Show();
+            var grid = Ui.Field<ZhiBanCommon.MyC1FlexGrid>(form, "dg1");
+            grid[1, "数据"] = "20";
+            lock (Data.Statements) Data.Statements.Clear();
+            Ui.Field<Button>(form, "btnSave").PerformClick();
 
-        Assert.Equal("delete from dbo.COST_BaseItem_Value where iSource=0", Data.Statements[0]);
-        Assert.Equal("insert into dbo.COST_BaseItem_Value(iSource,cCode,iValue,cMemo) values(0,'A01',20,'')", Data.Statements[1]);
-        Assert.Equal("insert into dbo.COST_BaseItem_Value(iSource,cCode,iValue,cMemo) values(0,'A02',0.95,'x')", Data.Statements[2]);
-        Assert.Contains("msg_save_success", Ui.Messages);
+            Assert.Equal("delete from dbo.COST_BaseItem_Value where iSource=0", Ui.Sent()[0]);
+            Assert.Equal("insert into dbo.COST_BaseItem_Value(iSource,cCode,iValue,cMemo) values(0,'A01',20,'')", Ui.Sent()[1]);
+            Assert.Equal("insert into dbo.COST_BaseItem_Value(iSource,cCode,iValue,cMemo) values(0,'A02',0.95,'x')", Ui.Sent()[2]);
+            Assert.Contains("msg_save_success", Ui.Messages);
+        });
     }
 }

@@ -16,6 +16,7 @@ static class Ui
 {
     public static readonly List<string> Messages = new List<string>();
     static readonly List<Func<Form, bool>> handlers = new List<Func<Form, bool>>();
+    static readonly HashSet<Form> answered = new HashSet<Form>();
     static Timer timer;
 
     /// <summary>Hands the next shown form of type T to the action, once.</summary>
@@ -44,11 +45,50 @@ static class Ui
         while (!condition() && DateTime.Now < end) { Application.DoEvents(); System.Threading.Thread.Sleep(10); }
     }
 
+    static readonly System.Collections.Concurrent.BlockingCollection<Action> work = new System.Collections.Concurrent.BlockingCollection<Action>();
+
+    /// <summary>Runs a test's body on the one thread that all the forms of the run live on.</summary>
+    public static void Run(Action body)
+    {
+        Exception failure = null;
+        using (var done = new System.Threading.ManualResetEventSlim())
+        {
+            work.Add(() => { try { body(); } catch (Exception ex) { failure = ex; } finally { done.Set(); } });
+            done.Wait();
+        }
+        if (failure != null) System.Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw();
+    }
+
+    static Ui()
+    {
+        var thread = new System.Threading.Thread(() => { foreach (var action in work.GetConsumingEnumerable()) action(); }) { IsBackground = true };
+        thread.SetApartmentState(System.Threading.ApartmentState.STA);
+        thread.Start();
+    }
+
+    /// <summary>Waits until no message box is open, including those that worker threads show.</summary>
+    public static bool NoMessageBoxOpen()
+    {
+        PumpUntil(() => !Application.OpenForms.Cast<Form>().ToList().Any(f => f.GetType().Name == "MessageBoxForm"));
+        return !Application.OpenForms.Cast<Form>().ToList().Any(f => f.GetType().Name == "MessageBoxForm");
+    }
+
+    /// <summary>The statements sent so far (worker threads may still be adding).</summary>
+    public static string[] Sent()
+    {
+        lock (TELLEVAN.DataBase.Data.Statements) return TELLEVAN.DataBase.Data.Statements.ToArray();
+    }
+
     public static void Reset()
     {
-        foreach (var f in Application.OpenForms.Cast<Form>().ToList()) f.Dispose();
+        // Message boxes that the screens show from worker threads hold those pool threads while
+        // they are open; enough threads keep the rest of the run from waiting on them.
+        System.Threading.ThreadPool.SetMinThreads(64, 64);
+        foreach (var f in Application.OpenForms.Cast<Form>().ToList())
+            if (f.InvokeRequired) f.BeginInvoke((Action)f.Close); else f.Dispose();
         Messages.Clear();
         handlers.Clear();
+        answered.Clear();
         TELLEVAN.DataBase.Data.Reset();
         timer?.Dispose();
         timer = new Timer { Interval = 50 };
@@ -59,9 +99,12 @@ static class Ui
                 if (!f.Visible) continue;
                 if (f.GetType().Name == "MessageBoxForm")
                 {
+                    // A box that a worker thread shows is closed on that thread.
+                    if (!answered.Add(f)) continue;
                     Messages.Add((string)f.GetType().GetField("msgbox_text", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(f));
-                    f.DialogResult = DialogResult.OK;
-                    return;
+                    if (f.InvokeRequired) f.BeginInvoke((Action)(() => f.DialogResult = DialogResult.OK));
+                    else f.DialogResult = DialogResult.OK;
+                    continue;
                 }
                 var handler = handlers.FirstOrDefault(h => h(f));
                 if (handler != null) { handlers.Remove(handler); return; }
