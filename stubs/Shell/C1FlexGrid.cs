@@ -393,21 +393,27 @@ namespace C1.Win.C1FlexGrid
                 if (table == null) return;
                 dataSource = table;
                 cellStyles.Clear();
-                Cols.Count = Cols.Fixed;
-                Rows.Count = Rows.Fixed;
-                for (int c = 0; c < table.Columns.Count; c++)
+                // The view is brought in line once, after the model is filled, not after each row.
+                syncing = true;
+                try
                 {
-                    var col = Cols.Add();
-                    col.Name = table.Columns[c].ColumnName;
-                    col.DataIndex = c;
-                    col.DataType = table.Columns[c].DataType;
-                    col.Caption = table.Columns[c].Caption;
+                    Cols.Count = Cols.Fixed;
+                    Rows.Count = Rows.Fixed;
+                    for (int c = 0; c < table.Columns.Count; c++)
+                    {
+                        var col = Cols.Add();
+                        col.Name = table.Columns[c].ColumnName;
+                        col.DataIndex = c;
+                        col.DataType = table.Columns[c].DataType;
+                        col.Caption = table.Columns[c].Caption;
+                    }
+                    foreach (DataRow dr in table.Rows)
+                    {
+                        var r = Rows.Add().Index;
+                        for (int c = 0; c < table.Columns.Count; c++) SetCell(r, Cols.Fixed + c, dr[c]);
+                    }
                 }
-                foreach (DataRow dr in table.Rows)
-                {
-                    var r = Rows.Add().Index;
-                    for (int c = 0; c < table.Columns.Count; c++) SetCell(r, Cols.Fixed + c, dr[c]);
-                }
+                finally { syncing = false; }
                 SyncView();
             }
         }
