@@ -191,7 +191,7 @@ Public Class frmSelect
         ' The list is rebuilt from disk, and selecting the new name then loads its dates through
         ' SelectedIndexChanged.
         boringPaths.Clear()
-        boringPaths.AddRange(Directory.GetDirectories(FrmMain.DataPath + "\" + txtTestName.Text))
+        boringPaths.AddRange(Directory.GetDirectories(Path.Combine(FrmMain.DataPath, txtTestName.Text)))
         lbxDirBoring.Items.Clear()
         For Each dirPath As Object In boringPaths
             lbxDirBoring.Items.Add(Path.GetFileName(CStr(dirPath)))
@@ -216,10 +216,13 @@ Public Class frmSelect
         If CheckCharacter(input) = False Then Exit Sub
         Dim boringPath As String = FrmMain.DataPath + "\" + testName + "\" + input
         If FolderExists(boringPath) Then Exit Sub
-        ' The rename moves the folder with all its CSV files.
+        ' The rename moves the folder with all its CSV files, and renames its XML files after the new name.
         Directory.Move(FrmMain.DataPath + "\" + testName + "\" + boringName, FrmMain.DataPath + "\" + testName + "\" + input)
+        For Each xmlSuffix As String In {".xml", "_v4.xml"}
+            If File.Exists(boringPath + "\Report\" + boringName + xmlSuffix) Then File.Move(boringPath + "\Report\" + boringName + xmlSuffix, boringPath + "\Report\" + input + xmlSuffix)
+        Next
         boringPaths.Clear()
-        boringPaths.AddRange(Directory.GetDirectories(FrmMain.DataPath + "\" + txtTestName.Text))
+        boringPaths.AddRange(Directory.GetDirectories(Path.Combine(FrmMain.DataPath, txtTestName.Text)))
         lbxDirBoring.Items.Clear()
         For Each dirPath As Object In boringPaths
             lbxDirBoring.Items.Add(Path.GetFileName(CStr(dirPath)))

@@ -30,4 +30,27 @@ Friend Module Editors
         Forms.FrmEdit.Show()
         Return Forms.FrmEdit
     End Function
+
+    ''' <summary>Runs the action with the 標準書式 template in DataPath, and its .set file and
+    ''' ExcelMake.exe beside the running exe, where FrmSelectFormat looks for them.</summary>
+    Public Sub WithExcelMake(act As Action)
+        Dim exeDir = Path.GetDirectoryName(GetType(FrmEdit).Assembly.Location)
+        File.Copy(Path.Combine(exeDir, "Data", "標準書式.xls"), Path.Combine(FrmMain.DataPath, "標準書式.xls"))
+        Dim placed As New List(Of String)
+        For Each name In {"標準書式.set", "ExcelMake.exe"}
+            Dim target = Path.Combine(Application.StartupPath, name)
+            If Not File.Exists(target) Then
+                File.Copy(Path.Combine(exeDir, name), target)
+                placed.Add(target)
+            End If
+        Next
+        Environment.SetEnvironmentVariable("MONO_PATH", exeDir)
+        Try
+            act()
+        Finally
+            For Each file In placed
+                IO.File.Delete(file)
+            Next
+        End Try
+    End Sub
 End Module

@@ -13,19 +13,7 @@ Public Class ExcelReportTests
     <Fact>
     Public Sub MakesOutFileAndWorkbookForTheDay()
         Dim edit = OpenEdit()
-        Dim exeDir = Path.GetDirectoryName(GetType(FrmEdit).Assembly.Location)
-        File.Copy(Path.Combine(exeDir, "Data", "標準書式.xls"), Path.Combine(FrmMain.DataPath, "標準書式.xls"))
-        ' FrmSelectFormat looks for the .set file and ExcelMake.exe beside the running exe.
-        Dim placed As New List(Of String)
-        For Each name In {"標準書式.set", "ExcelMake.exe"}
-            Dim target = Path.Combine(Application.StartupPath, name)
-            If Not File.Exists(target) Then
-                File.Copy(Path.Combine(exeDir, name), target)
-                placed.Add(target)
-            End If
-        Next
-        Environment.SetEnvironmentVariable("MONO_PATH", exeDir)
-        Try
+        WithExcelMake(Sub()
             edit.CCsv.BoredToday = "3.00"
             edit.CCsv.BoredTotal = "5.00"
             edit.CCsv.Weather = "晴れ"
@@ -67,10 +55,6 @@ Public Class ExcelReportTests
                     Assert.Equal(fields(col), sheet.GetRow(i).GetCell(col).StringCellValue)
                 Next
             Next
-        Finally
-            For Each file In placed
-                IO.File.Delete(file)
-            Next
-        End Try
+        End Sub)
     End Sub
 End Class

@@ -3,9 +3,8 @@ Imports DailyReport
 Public Class MainJobTests
     Private ReadOnly Forms As My.MyProject.MyForms = My.MyProject.Forms
 
-    ' 日報作成: survey and boring added, a date chosen, FrmEdit's 保存; then 日報編集 reopens it.
-    <Fact>
-    Public Sub CreateSaveAndReopenReport()
+    ''' <summary>日報作成: survey 調査A and boring B-1 added through frmSelect, 新規作成 for 2026-12-01.</summary>
+    Private Function CreateReport() As FrmEdit
         Ui.NewFolders()
         Dim main = Forms.FrmMain
         main.Show()
@@ -26,8 +25,14 @@ Public Class MainJobTests
                                     End Sub)
         Forms.frmSelect.btnReport.PerformClick()
         Ui.Pump()
+        Return Forms.FrmEdit
+    End Function
 
-        Dim edit = Forms.FrmEdit
+    ' 日報作成: FrmEdit's 保存; then 日報編集 reopens it.
+    <Fact>
+    Public Sub CreateSaveAndReopenReport()
+        Dim edit = CreateReport()
+        Dim main = Forms.FrmMain
         Assert.Equal("2026年12月01日", edit.TxtDate.Text)
         edit.BtnSave.PerformClick()
         Assert.Contains("データを保存しました。", Ui.Messages)
@@ -52,5 +57,36 @@ Public Class MainJobTests
         Ui.Pump()
         Assert.Equal("B-1", Forms.FrmEdit.TxtBoringName.Text)
         Assert.Equal(Path.Combine(boring, "20261201.csv"), FrmMain.SelectedCsvPath)
+    End Sub
+
+    ' エクセル日報作成 right after ボーリング名追加 makes the boring's workbook.
+    <Fact>
+    Public Sub AddedBoringGetsItsExcelReport()
+        Dim edit = CreateReport()
+        WithExcelMake(Sub()
+            Ui.Answer(DialogResult.OK)
+            edit.BtnCreateExcel.PerformClick()
+            Forms.FrmSelectFormat.BtnMakeExcel.PerformClick()
+        End Sub)
+        Assert.Empty(Ui.Errors)
+        Assert.True(File.Exists(Path.Combine(FrmMain.DataPath, "調査A", "B-1", "Report", "B-1_20261201.xls")))
+    End Sub
+
+    ' ボーリング名変更 takes the boring's XML along, so 日報編集 shows its header values.
+    <Fact>
+    Public Sub RenamedBoringKeepsItsHeader()
+        Dim edit = CreateReport()
+        edit.CXml.SurveyBaseData.Koujimei = "工事A"
+        Ui.Answer(DialogResult.Yes)
+        edit.BtnClose.PerformClick()
+
+        Forms.FrmMain.BtnEdit.PerformClick()
+        Ui.OnInputBox("B-1改")
+        Forms.frmSelect.btnEditBoring.PerformClick()
+        Assert.Equal("B-1改", Forms.frmSelect.lbxDirBoring.SelectedItem)
+        Forms.frmSelect.btnReport.PerformClick()
+        Ui.Pump()
+        Assert.Equal("工事A", Forms.FrmEdit.CXml.SurveyBaseData.Koujimei)
+        Assert.True(File.Exists(Path.Combine(FrmMain.DataPath, "調査A", "B-1改", "Report", "B-1改_v4.xml")))
     End Sub
 End Class
