@@ -254,7 +254,7 @@ Partial Class Fr_test
         Me.htestcode_dgv.Name = "htestcode_dgv"
         Me.htestcode_dgv.ReadOnly = True
         Me.htestcode_dgv.RowHeadersVisible = False
-        Me.htestcode_dgv.RowTemplate.Height = 21
+        Me.htestcode_dgv.RowTemplate.Height = 28
         Me.htestcode_dgv.Size = New System.Drawing.Size(324, 126)
         Me.htestcode_dgv.TabIndex = 4
         '
@@ -324,7 +324,7 @@ Partial Class Fr_test
         Me.hytestcode_dgv.Name = "hytestcode_dgv"
         Me.hytestcode_dgv.ReadOnly = True
         Me.hytestcode_dgv.RowHeadersVisible = False
-        Me.hytestcode_dgv.RowTemplate.Height = 21
+        Me.hytestcode_dgv.RowTemplate.Height = 28
         Me.hytestcode_dgv.Size = New System.Drawing.Size(727, 189)
         Me.hytestcode_dgv.TabIndex = 5
         '
@@ -448,7 +448,7 @@ Partial Class Fr_test
         Me.P2method_dgv.Name = "P2method_dgv"
         Me.P2method_dgv.ReadOnly = True
         Me.P2method_dgv.RowHeadersVisible = False
-        Me.P2method_dgv.RowTemplate.Height = 21
+        Me.P2method_dgv.RowTemplate.Height = 28
         Me.P2method_dgv.Size = New System.Drawing.Size(150, 188)
         Me.P2method_dgv.TabIndex = 13
         '
@@ -498,7 +498,7 @@ Partial Class Fr_test
         Me.P1method_dgv.Name = "P1method_dgv"
         Me.P1method_dgv.ReadOnly = True
         Me.P1method_dgv.RowHeadersVisible = False
-        Me.P1method_dgv.RowTemplate.Height = 21
+        Me.P1method_dgv.RowTemplate.Height = 28
         Me.P1method_dgv.Size = New System.Drawing.Size(150, 188)
         Me.P1method_dgv.TabIndex = 10
         '
@@ -563,7 +563,7 @@ Partial Class Fr_test
         Me.S2method_dgv.Name = "S2method_dgv"
         Me.S2method_dgv.ReadOnly = True
         Me.S2method_dgv.RowHeadersVisible = False
-        Me.S2method_dgv.RowTemplate.Height = 21
+        Me.S2method_dgv.RowTemplate.Height = 28
         Me.S2method_dgv.Size = New System.Drawing.Size(150, 190)
         Me.S2method_dgv.TabIndex = 15
         '
@@ -626,7 +626,7 @@ Partial Class Fr_test
         Me.S1method_dgv.Name = "S1method_dgv"
         Me.S1method_dgv.ReadOnly = True
         Me.S1method_dgv.RowHeadersVisible = False
-        Me.S1method_dgv.RowTemplate.Height = 21
+        Me.S1method_dgv.RowTemplate.Height = 28
         Me.S1method_dgv.Size = New System.Drawing.Size(150, 190)
         Me.S1method_dgv.TabIndex = 14
         '

@@ -141,7 +141,7 @@ Partial Class fr_Ndata
         Me.Ndata_dgvex.Name = "Ndata_dgvex"
         Me.Ndata_dgvex.RowHeadersWidth = 22
         Me.Ndata_dgvex.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
-        Me.Ndata_dgvex.RowTemplate.Height = 21
+        Me.Ndata_dgvex.RowTemplate.Height = 32
         Me.Ndata_dgvex.Size = New System.Drawing.Size(950, 422)
         Me.Ndata_dgvex.TabIndex = 1
         '

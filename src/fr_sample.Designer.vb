@@ -262,7 +262,7 @@ Partial Class fr_sample
         Me.samplingcode_dgv.ReadOnly = True
         Me.samplingcode_dgv.RowHeadersVisible = False
         Me.samplingcode_dgv.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
-        Me.samplingcode_dgv.RowTemplate.Height = 21
+        Me.samplingcode_dgv.RowTemplate.Height = 24
         Me.samplingcode_dgv.Size = New System.Drawing.Size(821, 158)
         Me.samplingcode_dgv.TabIndex = 6
         '
