@@ -521,7 +521,9 @@ Partial Public Class Fr_doshitu
         DisplayUserRockCode()
 
         ' Clearing the current cell means no code cell starts out as current when the window
-        ' opens.
+        ' opens. A grid makes its first cell current when its handle is created, which for a tab
+        ' page not yet shown comes later, so the handles are created first.
+        Dim codeGridHandles = {v3_subcode_dgv.Handle, v3_subcode2_dgv.Handle, v3_soilcode_dgv.Handle}
         v3_subcode_dgv.CurrentCell = Nothing
         v3_subcode2_dgv.CurrentCell = Nothing
         v3_soilcode_dgv.CurrentCell = Nothing

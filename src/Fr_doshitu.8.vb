@@ -310,11 +310,11 @@ Partial Public Class Fr_doshitu
                         ganseki_classic_dgv.Item(1 + ci * 3, ri).Value = name
                         ganseki_classic_dgv.Item(2 + ci * 3, ri).Value = symbol
                         ganseki_classic_dgv.Item(3 + ci * 3, ri).Value = targetCode
-                        InputGroupCodeCellCount += 1
+                        If name <> "" Then InputGroupCodeCellCount += 1
                     End If
                 Next
-                ' When no block could be placed, the row's stored name and symbol go into the
-                ' first triple so they stay visible.
+                ' When no block could be placed, or no code was found in the tables, the row's
+                ' stored name and symbol go into the first triple so they stay visible.
                 If InputGroupCodeCellCount = 0 Then
                     ganseki_classic_dgv.Item(1, ri).Value = _v3Gansekis(ri).Name
                     ganseki_classic_dgv.Item(2, ri).Value = _v3Gansekis(ri).Kigou
