@@ -186,6 +186,14 @@ Partial Public Class Fr_test
     ''' codes are checked against the full CSV lists.
     ''' </summary>
     Private Sub Fr_test_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        ' A grid opens an editor on its first cell when its handle is created, which for the
+        ' grids on the other tabs comes when the tab is first shown, and that editor's empty text
+        ' is written over the loaded value when the cell is left. The handles are created and the
+        ' editors closed before loading.
+        For Each grid As DataGridView In {htest_dgv, hytest_dgv, Ptest_dgv, Stest_dgv, atest_dgv}
+            Dim gridHandle = grid.Handle
+            grid.CurrentCell = Nothing
+        Next
         ' データの読込
         ReadData()
     End Sub

@@ -115,7 +115,7 @@ Partial Public Class Fr_test
 #End Region
 
 #Region "CellValidatedのうちメソッドから実装するもの"
-    Private Sub Htest_dgv_CellValidated(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles htest_dgv.CellValidated
+    Private Sub Htest_dgv_CellValidated(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles htest_dgv.CellEndEdit
         Dim nColIndx As Integer = htest_dgv.CurrentCell.ColumnIndex
         Dim nRowIndx As Integer = htest_dgv.CurrentCell.RowIndex
 
@@ -153,7 +153,7 @@ Partial Public Class Fr_test
             Case 7, 10, 13
         End Select
     End Sub
-    Private Sub Hytest_dgv_CellValidated(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles hytest_dgv.CellValidated
+    Private Sub Hytest_dgv_CellValidated(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles hytest_dgv.CellEndEdit
         Dim nColIndx As Integer = hytest_dgv.CurrentCell.ColumnIndex
         Dim nRowIndx As Integer = hytest_dgv.CurrentCell.RowIndex
 
@@ -190,7 +190,7 @@ Partial Public Class Fr_test
 
         End Select
     End Sub
-    Private Sub Ptest_dgv_CellValidated(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Ptest_dgv.CellValidated
+    Private Sub Ptest_dgv_CellValidated(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Ptest_dgv.CellEndEdit
 
         Dim nColIndx As Integer = Ptest_dgv.CurrentCell.ColumnIndex
 
@@ -203,7 +203,7 @@ Partial Public Class Fr_test
 
         End Select
     End Sub
-    Private Sub Stest_dgv_CellValidated(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Stest_dgv.CellValidated
+    Private Sub Stest_dgv_CellValidated(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Stest_dgv.CellEndEdit
         Dim nColIndx As Integer = Stest_dgv.CurrentCell.ColumnIndex
 
         Select Case nColIndx
@@ -214,7 +214,7 @@ Partial Public Class Fr_test
                 ValidateIntegerCurrentCell(Stest_dgv, 0)
         End Select
     End Sub
-    Private Sub Atest_dgv_CellValidated(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles atest_dgv.CellValidated
+    Private Sub Atest_dgv_CellValidated(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles atest_dgv.CellEndEdit
         Dim nColIndx As Integer = atest_dgv.CurrentCell.ColumnIndex
         Select Case nColIndx
             Case 1, 2

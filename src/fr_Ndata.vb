@@ -108,7 +108,7 @@ Public Class fr_Ndata
                 End If
 
             ' Column 7 can be typed into only while all three blow counts are blank. Otherwise
-            ' CellValidated computes it.
+            ' the end of an edit computes it.
             Case 7                                                 '打撃回数が空白の場合には合計欄を書き込みをできなくする
                 If (Ndata_dgvex(1, rw).Value = Nothing) AndAlso
                    (Ndata_dgvex(2, rw).Value = Nothing) AndAlso
@@ -177,7 +177,7 @@ Public Class fr_Ndata
     End Sub
 
     '1枚目セルのデータ有効性確認イベント（複数項目確認）
-    Private Sub Ndata_dgv_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Ndata_dgvex.CellValidated
+    Private Sub Ndata_dgv_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Ndata_dgvex.CellEndEdit
         Dim rw As Integer = Ndata_dgvex.CurrentCell.RowIndex       '現在のセルの行列取得
         Dim cl As Integer = Ndata_dgvex.CurrentCell.ColumnIndex
 
@@ -528,6 +528,9 @@ Public Class fr_Ndata
     '起動部分
     Private Sub Fr_Ndata_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' Data are loaded on Shown, after Load has sized and styled both grids.
+        ' Showing the form opened an editor on the first cell; it is closed before loading, so
+        ' that its empty text is not written over the loaded value when the cell is left.
+        Ndata_dgvex.CurrentCell = Nothing
         Dataset()
     End Sub
 

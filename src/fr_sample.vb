@@ -101,6 +101,9 @@ Public Class fr_sample
     '-------------------------------------------------------------------------------
     Private Sub Fr_sample_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         ' Runs after Load, so the sam3 code choices already exist when codes are assigned.
+        ' Showing the form opened an editor on the first cell; it is closed before loading, so
+        ' that its empty text is not written over the loaded value when the cell is left.
+        sample_dgv.CurrentCell = Nothing
         Dataset()
     End Sub
 
@@ -470,7 +473,7 @@ Public Class fr_sample
     '      ：e　　　　：イベントデータ
     '　戻値：なし
     '-------------------------------------------------------------------------------
-    Private Sub Sample_dgv_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles sample_dgv.CellValidated
+    Private Sub Sample_dgv_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles sample_dgv.CellEndEdit
         Select Case sample_dgv.CurrentCell.ColumnIndex
             Case 0, 1
                 Round(sample_dgv)
@@ -478,7 +481,7 @@ Public Class fr_sample
         End Select
     End Sub
 
-    Private Sub Material_dgv_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles material_dgv.CellValidated
+    Private Sub Material_dgv_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles material_dgv.CellEndEdit
         Select Case material_dgv.CurrentCell.ColumnIndex
             Case 0
                 Round(material_dgv)

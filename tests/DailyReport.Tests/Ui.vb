@@ -100,6 +100,14 @@ Public Module Ui
         tabs.SelectedTab = DirectCast(control, TabPage)
     End Sub
 
+    ''' <summary>Types the text into a cell and moves on to the cell to its right, as Tab does.</summary>
+    Public Sub TypeCell(grid As DataGridView, column As Integer, row As Integer, text As String)
+        grid.CurrentCell = grid(column, row)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = text
+        grid.CurrentCell = grid(column + 1, row)
+    End Sub
+
     ''' <summary>Lets queued window messages run.</summary>
     Public Sub Pump()
         For i = 1 To 5
