@@ -260,9 +260,16 @@ namespace C1.Win.C1FlexGrid
                 syncing = true;
                 try { this[e.RowIndex, e.ColumnIndex] = view[e.ColumnIndex, e.RowIndex].Value; }
                 finally { syncing = false; }
-                // The handlers may change the grid, which the view allows only after the edit ends.
+                // The handlers may change the grid, which the view allows only after the edit ends;
+                // while they run, Row and Col are the edited cell, as in the real grid.
                 var args = new RowColEventArgs(e.RowIndex, e.ColumnIndex);
-                BeginInvoke(new Action(() => { SyncView(); AfterEdit?.Invoke(this, args); }));
+                BeginInvoke(new Action(() =>
+                {
+                    SyncView();
+                    edited = args;
+                    try { AfterEdit?.Invoke(this, args); }
+                    finally { edited = null; }
+                }));
             };
             view.CellBeginEdit += (s, e) =>
             {
@@ -270,6 +277,14 @@ namespace C1.Win.C1FlexGrid
                 args.Cancel = !CanEdit(e.RowIndex, e.ColumnIndex);
                 if (!args.Cancel) BeforeEdit?.Invoke(this, args);
                 e.Cancel = args.Cancel;
+            };
+            // A cell whose style or column has an Editor is typed through it: the editor's own key
+            // handling decides which keys reach the cell.
+            view.EditingControlShowing += (s, e) =>
+            {
+                cellEditor = EditorOf(view.CurrentCell.RowIndex, view.CurrentCell.ColumnIndex);
+                e.Control.KeyPress -= TypeThroughEditor;
+                e.Control.KeyPress += TypeThroughEditor;
             };
             view.CellFormatting += (s, e) => Paint(e.RowIndex, e.ColumnIndex, e.CellStyle);
             view.CellClick += (s, e) => OnClick(EventArgs.Empty);
@@ -301,19 +316,50 @@ namespace C1.Win.C1FlexGrid
         public event RowColEventHandler BeforeEdit;
         public event RowColEventHandler BeforeResizeColumn;
 
-        /// <summary>The current cell's row and column.</summary>
+        RowColEventArgs edited;
+        Control cellEditor;
+
+        IEnumerable<DataGridViewCell> Selected { get { return view.SelectedCells.Cast<DataGridViewCell>(); } }
+
+        /// <summary>The current cell's row and column: the edited cell while its edit events run, and
+        /// the top left of a selection of several cells, whichever way it was made.</summary>
         public int Row
         {
-            get { return view.CurrentCell == null ? (Rows.Count > Rows.Fixed ? Rows.Fixed : -1) : view.CurrentCell.RowIndex; }
+            get
+            {
+                if (edited != null) return edited.Row;
+                if (view.SelectedCells.Count > 1) return Selected.Min(c => c.RowIndex);
+                return view.CurrentCell == null ? (Rows.Count > Rows.Fixed ? Rows.Fixed : -1) : view.CurrentCell.RowIndex;
+            }
             set { Select(value, Col); }
         }
         public int Col
         {
-            get { return view.CurrentCell == null ? Cols.Fixed : view.CurrentCell.ColumnIndex; }
+            get
+            {
+                if (edited != null) return edited.Col;
+                if (view.SelectedCells.Count > 1) return Selected.Min(c => c.ColumnIndex);
+                return view.CurrentCell == null ? Cols.Fixed : view.CurrentCell.ColumnIndex;
+            }
             set { Select(Row, value); }
         }
-        public int RowSel { get { return view.SelectedCells.Count == 0 ? Row : view.SelectedCells.Cast<DataGridViewCell>().Max(c => c.RowIndex); } }
-        public int ColSel { get { return view.SelectedCells.Count == 0 ? Col : view.SelectedCells.Cast<DataGridViewCell>().Max(c => c.ColumnIndex); } }
+        public int RowSel { get { return view.SelectedCells.Count == 0 ? Row : Selected.Max(c => c.RowIndex); } }
+        public int ColSel { get { return view.SelectedCells.Count == 0 ? Col : Selected.Max(c => c.ColumnIndex); } }
+
+        Control EditorOf(int row, int col) { return StyleOf(row, col)?.Editor ?? Cols[col].Editor; }
+
+        static readonly System.Reflection.MethodInfo onKeyPress = typeof(Control).GetMethod("OnKeyPress", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance);
+
+        /// <summary>Hands a key typed into the cell to the cell's editor, holding the cell's text, which
+        /// marks the key handled when the editor refuses it.</summary>
+        void TypeThroughEditor(object sender, KeyPressEventArgs e)
+        {
+            var box = sender as TextBoxBase;
+            if (cellEditor == null || box == null) return;
+            cellEditor.Text = box.Text;
+            (cellEditor as TextBoxBase)?.Select(box.SelectionStart, box.SelectionLength);
+            onKeyPress.Invoke(cellEditor, new object[] { e });
+        }
 
         public void Select(int row, int col)
         {

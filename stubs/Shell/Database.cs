@@ -1,8 +1,9 @@
 // Stand-in for the shell's database access (Common.Data), which sends T-SQL to SQL Server and its
 // stored procedures; neither can be had here. It keeps every statement it is sent, in order, and
-// answers a query from the result table registered for the procedure, function or table that the
-// statement names (the registered name that comes first in it), else with an empty result.
-// Statements that change data are recorded and succeed.
+// answers a query, as the database would, from the result table registered for what the statement
+// reads: the procedure it executes, else the table it selects from (that of its first selected
+// column, else the first after FROM), else the function a plain select calls; with an empty result
+// when nothing is registered under that name. Statements that change data are recorded and succeed.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -25,7 +26,7 @@ namespace TELLEVAN.DataBase
 
         static void Keep(string sql) { lock (Statements) Statements.Add(sql); Sent?.Invoke(sql); }
 
-        /// <summary>Answers the statements that name <paramref name="name"/> with copies of the tables
+        /// <summary>Answers the statements that read <paramref name="name"/> with copies of the tables
         /// (a procedure that returns several results gets several).</summary>
         public static void Register(string name, params DataTable[] tables) { results[name] = tables; }
 
@@ -34,10 +35,32 @@ namespace TELLEVAN.DataBase
         static DataTable[] Answers(string sql)
         {
             Keep(sql);
-            var name = results.Keys.Select(k => new { k, m = Regex.Match(sql, @"(?<![\w])" + Regex.Escape(k) + @"(?![\w])", RegexOptions.IgnoreCase) })
-                                   .Where(x => x.m.Success).OrderBy(x => x.m.Index).ThenByDescending(x => x.k.Length)
-                                   .Select(x => x.k).FirstOrDefault();
-            return name == null ? new[] { new DataTable() } : results[name].Select(t => t.Copy()).ToArray();
+            DataTable[] tables;
+            return results.TryGetValue(Source(sql), out tables) ? tables.Select(t => t.Copy()).ToArray() : new[] { new DataTable() };
+        }
+
+        /// <summary>The procedure the statement executes (with EXEC, or named first in the batch), else
+        /// the table it selects from: that of the first selected column's alias (B in "select B.x from
+        /// T A join U B"), else the first table or table function after FROM; else the function a
+        /// select without FROM calls; "" when it reads none.</summary>
+        static string Source(string sql)
+        {
+            const string name = @"\s*(?:\[?\w+\]?\.)*\[?(\w+)\]?";
+            const RegexOptions ignoreCase = RegexOptions.IgnoreCase;
+            var first = Regex.Match(sql, "^" + name);
+            if (first.Success && !Regex.IsMatch(first.Groups[1].Value, @"^(select|insert|update|delete|declare|set|if|with|begin|truncate|exec|execute)$", ignoreCase))
+                return first.Groups[1].Value;
+            var exec = Regex.Match(sql, @"\bexec(?:ute)?\s" + name, ignoreCase);
+            if (exec.Success) return exec.Groups[1].Value;
+            var from = Regex.Match(sql, @"\bfrom\s" + name, ignoreCase);
+            if (from.Success)
+            {
+                var alias = Regex.Match(sql, @"\bselect\s+(?:top\s+\d+\s+)?(?:\w+\()*\[?(\w+)\]?\.\[?\w", ignoreCase);
+                var aliased = alias.Success ? Regex.Match(sql, @"\b(?:from|join)\s" + name + @"\s+(?:as\s+)?" + Regex.Escape(alias.Groups[1].Value) + @"\b", ignoreCase) : Match.Empty;
+                return (aliased.Success ? aliased : from).Groups[1].Value;
+            }
+            var call = Regex.Match(sql, @"\bselect\s" + name + @"\s*\(", ignoreCase);
+            return call.Success ? call.Groups[1].Value : "";
         }
 
         static DataTable Answer(string sql) { return Answers(sql)[0]; }

@@ -12,11 +12,12 @@ namespace ZhiBanCommon
         /// <summary>The host's texts by key (messages, and column captions by column name).</summary>
         public static readonly Dictionary<string, string> Texts = new Dictionary<string, string>();
 
-        /// <summary>The host's text for the key, else the key; {0}… take the arguments.</summary>
+        /// <summary>The host's text for the key, else "not found", on which the screens show their own
+        /// text; {0}… take the arguments.</summary>
         public string GetMsg(string key, params object[] args)
         {
             string text;
-            if (!Texts.TryGetValue(key ?? "", out text)) text = key;
+            if (!Texts.TryGetValue(key ?? "", out text)) text = "not found";
             return args != null && args.Length > 0 ? string.Format(text, args) : text;
         }
 

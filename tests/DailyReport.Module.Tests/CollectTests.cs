@@ -64,7 +64,7 @@ public class CollectTests
         {
             Ui.Reset();
             Data.Register("HD_sp_DailyReport_Collect", Report("10"), Ui.Table("memo", new object[] { "" }));
-            Data.Register("iExchangeRate", Ui.Table("rate", new object[] { "1" }));
+            Data.Register("COST_DailyReport_Value", Ui.Table("rate", new object[] { "1" }));
             Data.Register("HD_sp_DailyReport_Save", Ui.Table("id", new object[] { "7" }));
             var f = Open(2, 5);
 
@@ -75,27 +75,28 @@ public class CollectTests
             Ui.Field<Button>(f.Form, "btnSave").PerformClick();
             var save = Ui.Sent().Single(s => s.StartsWith("dbo.HD_sp_DailyReport_Save"));
             Assert.Contains("<ValueDetail ItemID=\"1\" iValue=\"20.00\"", save);
-            Assert.Contains("msg_saveSucess", Ui.Messages);
+            Assert.Contains("保存成功！", Ui.Messages);
         });
     }
 
-    // 提交 is refused before the report is saved, and on a Sunday whose week adjustment is missing.
+    // 提交 is refused before the report is saved, and for a report in another status than 1, whose
+    // text the refusal names.
     [Fact]
-    public void SubmitRefusesUnsavedReportsAndSundaysWithoutWeekAdjustment()
+    public void SubmitRefusesUnsavedAndSubmittedReports()
     {
         Ui.Run(() =>
         {
             Ui.Reset();
             Data.Register("HD_sp_DailyReport_Collect", Report("10"), Ui.Table("memo", new object[] { "" }));
-            Data.Register("iExchangeRate", Ui.Table("rate", new object[] { "1" }));
+            Data.Register("COST_DailyReport_Value", Ui.Table("v", new object[] { "1" }));
             var f = Open(2, -1);
             Ui.Call(f.Form, "btnSubmit_Click");
-            Assert.Contains("msg_FrmDRCollect_SubmitFail1", Ui.Messages);
+            Assert.Contains("提交失败，请先保存汇总数据！", Ui.Messages);
 
             f.Form.m_DRID = 5;
-            Data.Register("WeekDay", Ui.Table("v", new object[] { "1" }));
+            Data.Register("sb_NormalType", Ui.Table("cText", new object[] { "已提交" }));
             Ui.Call(f.Form, "btnSubmit_Click");
-            Assert.Contains("msg_FrmDRCollect_SubmitFail3", Ui.Messages);
+            Assert.Contains("提交失败," + Ui.Field<TextBox>(f.Form, "txtDate").Text + "的日报表已提交", Ui.Messages);
             Assert.DoesNotContain(Ui.Sent(), s => s.Contains("HD_sp_DailyReport_Submit"));
         });
     }

@@ -45,7 +45,7 @@ public class ExcelTests
             var answer = (string)typeof(FrmDRList).GetMethod("BatchImportDR_Click", BindingFlags.NonPublic | BindingFlags.Static)
                 .Invoke(null, new object[] { app, workbook, first, 3 });
 
-            Assert.Equal("msg_FrmDRList_BatchImportMsg5", answer);
+            Assert.Equal("导入成功！", answer);
             var save = Ui.Sent().Single(s => s.StartsWith("dbo.HD_sp_DailyReport_BatchImportSave"));
             Assert.Contains("<ValueDetail rowIndex=\"4\" sDailyDate=\"20261201\" DailyDate=\"2026-12-01 00:00:00\" ItemCode=\"D001\" iValue=\"10\" />", save);
             Assert.Contains("<ValueDetail rowIndex=\"5\" sDailyDate=\"20261202\" DailyDate=\"2026-12-02 00:00:00\" ItemCode=\"D002\" iValue=\"5\" />", save);

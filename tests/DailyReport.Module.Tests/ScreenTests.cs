@@ -1,3 +1,4 @@
+using System;
 using System.Linq;
 using System.Windows.Forms;
 using DailyReport.DailyReport;
@@ -13,7 +14,7 @@ public class ScreenTests
         Ui.Run(() =>
         {
             Ui.Reset();
-            Data.Register("GETDATE", Ui.Table("d", new object[] { "2026-12-14" }));
+            Data.Register("DATEADD", Ui.Table("d", new object[] { "2026-12-14" }));
             Data.Register("HD_sp_DailyReport_GetDRList_Left", Ui.Table("日期,星期,状态,日报表状态编号,星期中文",
                 new object[] { "2026-12-13", "Sun", "已提交", "3", "星期日" }, new object[] { "2026-12-14", "Mon", "未汇总", "0", "星期一" }));
             Data.Register("COST_DailyReport_Value", Ui.Table("ID,类型编号,类型,状态编号,状态", new object[] { "5", "0", "日报表", "3", "已提交" }));
@@ -53,7 +54,36 @@ public class ScreenTests
             Assert.Equal("delete from dbo.COST_BaseItem_Value where iSource=0", Ui.Sent()[0]);
             Assert.Equal("insert into dbo.COST_BaseItem_Value(iSource,cCode,iValue,cMemo) values(0,'A01',20,'')", Ui.Sent()[1]);
             Assert.Equal("insert into dbo.COST_BaseItem_Value(iSource,cCode,iValue,cMemo) values(0,'A02',0.95,'x')", Ui.Sent()[2]);
-            Assert.Contains("msg_save_success", Ui.Messages);
+            Assert.Contains("保存成功！", Ui.Messages);
+        });
+    }
+
+    // 电费附表: 度数 typed into a row and left for another row recomputes that row's 电费 and the
+    // 当日合计 row's totals.
+    [Fact]
+    public void ElectricityEditRecomputesTheRowAndTheTotals()
+    {
+        Ui.Run(() =>
+        {
+            Ui.Reset();
+            Data.Register("COST_BaseItem_Value", Ui.Table("iValue", new object[] { "0.85" }));
+            Data.Register("HD_sp_DailyReport_GetScheduleElectricityFees", Ui.Table("部门,度数,面积,单位度数,电费,基本/电损,合计电费,备注,部门编号,是否隐藏",
+                new object[] { "当日合计", "560", "", "", "476", "32", "508", "", "1", "1" },
+                new object[] { "机台A组", "350", "120", "2.92", "297.5", "20", "317.5", "", "101", "1" },
+                new object[] { "机台B组", "210", "80", "2.63", "178.5", "12", "190.5", "", "102", "1" }));
+            var form = new FrmScheduleElectricityFees { m_date = new DateTime(2026, 12, 13), m_operate = 1 };
+            form.Show();
+            var grid = Ui.Field<ZhiBanCommon.MyC1FlexGrid>(form, "dg1");
+            var view = (DataGridView)typeof(C1.Win.C1FlexGrid.C1FlexGrid).GetField("view", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(grid);
+            int column = grid.Cols.IndexOf("度数");
+            view.CurrentCell = view[column, 3];
+            view.BeginEdit(true);
+            view.EditingControl.Text = "300";
+            view.CurrentCell = view[column, 2];
+            Ui.PumpUntil(() => Convert.ToDecimal(grid[1, "度数"]) == 650);
+
+            Assert.Equal(255m, Convert.ToDecimal(grid[3, "电费"]));
+            Assert.Equal(new[] { 650m, 200m, 552.5m }, new[] { "度数", "面积", "电费" }.Select(c => Convert.ToDecimal(grid[1, c])));
         });
     }
 }

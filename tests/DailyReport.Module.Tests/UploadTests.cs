@@ -68,8 +68,7 @@ public class UploadTests
                 new object[] { "True", "5", "2026-12-13", "日报表", "已审批", "0", "", "", "admin", "" }));
             Data.Register("sb_Company", Ui.Table("cProfit", new object[] { "P01" }));
             Data.Register("getdate", Ui.Table("d", new object[] { "2026-12-14" }));
-            Data.Register("DailyDate", Ui.Table("DailyDate,dCancelUploadDate,dUploadDate", new object[] { "2026-12-13", "", "2026-12-14 10:00:00" }));
-            Data.Register("iExchangeRate", Ui.Table("rate", new object[] { "1" }));
+            Data.Register("COST_DailyReport_Value", Ui.Table("DailyDate,dCancelUploadDate,dUploadDate", new object[] { "2026-12-13", "", "2026-12-14 10:00:00" }));
             Data.Register("HD_sp_DailyReport_DRSearch", Ui.Table("一级项目,项目,单位,当日,调整后,月调整前,年调整前,ItemCode2,cFormula,cUseFormula,FormulaValue,iDecimalDigit2,cFree3,年调整后,bModify2",
                 new object[] { "进尺", "进尺", "m", "10", "300", "300", "3000", "D001", "", "", "", "2", "0", "3000", "1" },
                 new object[] { "台班", "台班", "台班", "4", "120", "120", "1200", "D002", "", "", "", "2", "0", "1200", "1" },
@@ -79,8 +78,7 @@ public class UploadTests
             Data.Register("HD_sp_DailyReport_GetScheduleMaterial", Ui.Table("材料名称,数量,当日金额,cCode,cCode2,iDecimalDigit",
                 new object[] { "钻头", "2", "1200", "M002", "M003", "2" }, new object[] { "小计", "", "", "M003", "M003", "2" }));
             Data.Register("sb_Department", Ui.Table("cDeptName", new object[] { "钻探公司" }));
-            Data.Register("日报服务IP", Ui.Table("v", new object[] { address }));
-            Data.Register("日报使用中转", Ui.Table("v", new object[] { "0" }));
+            Data.Register("系统参数", Ui.Table("参数值", new object[] { address }));
             var form = new FrmDRUpload();
             form.Show();
             Ui.Field<Button>(form, "btnReport").PerformClick();
