@@ -108,6 +108,7 @@ namespace DailyReport.DailyReport
             this.btnQuery.Text = "查  询";
             this.btnQuery.UseVisualStyleBackColor = true;
             this.btnQuery.Visible = false;
+            this.btnQuery.Click += new System.EventHandler(this.btnQuery_Click);
             // 
             // btnExport
             // 
@@ -256,7 +257,7 @@ namespace DailyReport.DailyReport
             {
 
                 //无记录时，进行统计
-                this.dateTimePicker1.Text = sCollectDate;
+                this.dateTimePicker1.Value = Convert.ToDateTime(sCollectDate);
                 // iType 0 fills the grid with freshly collected figures instead of the saved ones.
                 getdata(0);
 
@@ -745,7 +746,7 @@ namespace DailyReport.DailyReport
         /// <returns></returns>
         public MyC1FlexGrid GetExportList(string sDate, int chkbox)
         {
-            this.dateTimePicker1.Text = sDate;
+            this.dateTimePicker1.Value = Convert.ToDateTime(sDate);
             getdata(2);
             return dg1;
         }

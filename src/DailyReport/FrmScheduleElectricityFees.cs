@@ -308,7 +308,7 @@ namespace DailyReport.DailyReport
         {
             try
             {
-                dateTimePicker1.Text = sCollectDate;
+                dateTimePicker1.Value = Convert.ToDateTime(sCollectDate);
                 getdata(0);
                 string sSql = "";
                 sSql = "select ID from dbo.COST_Schedule where iType = 2 and istatus =1 and DailyDate = '" + m_date + "'";
@@ -586,6 +586,7 @@ namespace DailyReport.DailyReport
                     TolTalElectricityFees = TolTalElectricityFees + Common.ParseStringToDecimal(dg1.Rows[row]["合计电费"].ToString());
                 }
                 dg1.Rows[1]["度数"] = Common.ParseDecimalToString(TotalDegrees, 10);
+                dg1.Rows[1]["面积"] = Common.ParseDecimalToString(TotalOutput, 10);
                 dg1.Rows[1]["电费"] = Common.ParseDecimalToString(TotaElectricityFees, 10);
                 dg1.Rows[1]["基本/电损"] = Common.ParseDecimalToString(TotalPowerLoss, 10);
                 dg1.Rows[1]["合计电费"] = Common.ParseDecimalToString(TolTalElectricityFees, 10);
@@ -1238,7 +1239,7 @@ namespace DailyReport.DailyReport
 
         public ZhiBanCommon.MyC1FlexGrid GetExportList(string sDate, int chkbox)
         {
-            dateTimePicker1.Text = sDate;
+            dateTimePicker1.Value = Convert.ToDateTime(sDate);
             checkBox1.Visible = true;
             if (chkbox == 1)
             {

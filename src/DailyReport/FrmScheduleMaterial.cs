@@ -137,7 +137,7 @@ namespace DailyReport.DailyReport
         {
             try
             {
-                this.dateTimePicker1.Text = sCollectDate;
+                this.dateTimePicker1.Value = Convert.ToDateTime(sCollectDate);
                 getdata(0);
 
                 string strSQL = "";
@@ -2231,7 +2231,7 @@ namespace DailyReport.DailyReport
         /// </summary>
         public ZhiBanCommon.MyC1FlexGrid GetExportList1(string sDate,int chkbox)
         {
-            dateTimePicker1.Text = sDate;
+            dateTimePicker1.Value = Convert.ToDateTime(sDate);
             checkBox1.Visible = true;
             if (chkbox == 1)
             {
@@ -2258,7 +2258,7 @@ namespace DailyReport.DailyReport
         /// </summary>
         public ZhiBanCommon.MyC1FlexGrid GetExportList2(string sDate, int chkbox)
         {
-            dateTimePicker1.Text = sDate;
+            dateTimePicker1.Value = Convert.ToDateTime(sDate);
             checkBox1.Visible = true;
             if (chkbox == 1)
             {
