@@ -33,12 +33,7 @@ namespace ZhiBan
             Common.CurrentUserName = "admin";
             Common.CurrentUserID = 1;
             Common.CurrentLanguage = "zh-CN";
-            // "<name>.csv" answers the statements that name <name>; "<name>.2.csv" and so on are the
-            // further results of the same procedure.
-            foreach (var group in Directory.GetFiles(args[0], "*.csv")
-                                           .GroupBy(f => Regex.Replace(Path.GetFileNameWithoutExtension(f), @"\.\d+$", "")))
-                Data.Register(group.Key, group.OrderBy(f => int.TryParse(Path.GetExtension(Path.GetFileNameWithoutExtension(f)).TrimStart('.'), out var n) ? n : 1)
-                                              .Select(LoadCsv).ToArray());
+            Load(args[0]);
 
             Console.OutputEncoding = System.Text.Encoding.UTF8;
             Data.Sent += sql => Console.WriteLine(sql);
@@ -76,15 +71,32 @@ namespace ZhiBan
             }
         }
 
-        /// <summary>A CSV file as a table of text columns; empty fields are nulls.</summary>
+        /// <summary>Registers the folder's tables: "<name>.csv" answers the statements that read
+        /// <name>; "<name>.2.csv" and so on are the further results of the same procedure.</summary>
+        static void Load(string folder)
+        {
+            foreach (var group in Directory.GetFiles(folder, "*.csv")
+                                           .GroupBy(f => Regex.Replace(Path.GetFileNameWithoutExtension(f), @"\.\d+$", "")))
+                Data.Register(group.Key, group.OrderBy(f => int.TryParse(Path.GetExtension(Path.GetFileNameWithoutExtension(f)).TrimStart('.'), out var n) ? n : 1)
+                                              .Select(LoadCsv).ToArray());
+        }
+
+        /// <summary>A CSV file as a table of text columns, but for a column whose values are all True or
+        /// False, which is a bit column; empty fields are nulls.</summary>
         static DataTable LoadCsv(string path)
         {
             var table = new DataTable(Path.GetFileNameWithoutExtension(path));
             var lines = File.ReadAllLines(path).Where(l => l.Length > 0).ToArray();
             if (lines.Length == 0) return table;
-            foreach (var name in lines[0].Split(',')) table.Columns.Add(name.Trim());
-            foreach (var line in lines.Skip(1))
-                table.Rows.Add(line.Split(',').Take(table.Columns.Count).Select(v => v == "" ? (object)DBNull.Value : v).ToArray());
+            var rows = lines.Skip(1).Select(l => l.Split(',')).ToList();
+            foreach (var name in lines[0].Split(','))
+            {
+                var column = table.Columns.Add(name.Trim());
+                if (rows.Count > 0 && rows.All(r => column.Ordinal < r.Length && (r[column.Ordinal] == "True" || r[column.Ordinal] == "False")))
+                    column.DataType = typeof(bool);
+            }
+            foreach (var fields in rows)
+                table.Rows.Add(fields.Take(table.Columns.Count).Select(v => v == "" ? (object)DBNull.Value : v).ToArray());
             return table;
         }
     }

@@ -621,6 +621,11 @@ namespace C1.Win.C1FlexGrid
                 view.RowCount = Cols.Count > 0 ? Rows.Count : 0;
                 for (int c = 0; c < Cols.Count; c++)
                 {
+                    // A bool column's cells below the fixed rows are check boxes, as in the real grid.
+                    bool check = Cols[c].DataType == typeof(bool);
+                    for (int r = Rows.Fixed; r < view.RowCount; r++)
+                        if (check != view[c, r] is DataGridViewCheckBoxCell)
+                            view[c, r] = check ? new DataGridViewCheckBoxCell() : (DataGridViewCell)new DataGridViewTextBoxCell();
                     view.Columns[c].Width = Math.Max(Cols[c].Width, 2);
                     view.Columns[c].Visible = Cols[c].Visible;
                     view.Columns[c].SortMode = DataGridViewColumnSortMode.NotSortable;
