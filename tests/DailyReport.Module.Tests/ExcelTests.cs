@@ -18,6 +18,66 @@ public class ExcelTests
         return Path.Combine(folder, name);
     }
 
+    /// <summary>A file of the host's example folders.</summary>
+    static string Example(params string[] names)
+    {
+        return Path.GetFullPath(Path.Combine(new[] { AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "host" }.Concat(names).ToArray()));
+    }
+
+    /// <summary>Registers an example folder's tables, as ZhiBan.exe does.</summary>
+    static void LoadExample(string folder)
+    {
+        Type.GetType("ZhiBan.Program, ZhiBan").GetMethod("Load", BindingFlags.NonPublic | BindingFlags.Static).Invoke(null, new object[] { Example(folder) });
+    }
+
+    // 汇总 of a month adjustment imports the example 科目余额 workbook: the balance table is emptied
+    // and the accounts above 总计 are sent.
+    [Fact]
+    public void MonthCollectImportsTheBalanceWorkbook()
+    {
+        Ui.Run(() =>
+        {
+            Ui.Reset();
+            LoadExample("example-month");
+            var form = new FrmDRCollect { m_iType = 1, m_iCollectType = 1, m_dDate = new DateTime(2025, 2, 28), m_DRID = -1 };
+            form.Show();
+            Ui.OnForm<FrmHUILV>(d => { Ui.Field<TextBox>(d, "txtHuiLv").Text = "6.9"; Ui.Field<Button>(d, "btnOK").PerformClick(); });
+            Ui.OnFileDialog(Example("example", "科目余额.xls"));
+            Ui.Field<Button>(form, "btnCollect").PerformClick();
+            Ui.PumpUntil(() => Ui.Sent().Any(s => s.StartsWith("dbo.HD_sp_DailyReport_Collect @p_Date='2025-02-28 00:00:00',@p_Type=1,@p_Collect=1")));
+
+            Assert.Contains("truncate table dbo.COST_SubjectBalance", Ui.Sent());
+            var balance = Ui.Sent().Single(s => s.Contains("<SubjectBalance>"));
+            Assert.Contains("<ValueDetail cCode=\"6401\" CurrencyType=\"人民币\" Direction1=\"借\" InitialBalance=\"0\"", balance);
+            Assert.Contains("CurrencyType=\"美元\" Direction1=\"借\" InitialBalance=\"6900\" Initialoriginal=\"1000\"", balance);
+            Assert.DoesNotContain("9999", balance);
+        });
+    }
+
+    // 导出 of a viewed day report writes the example report's visible columns into a workbook.
+    [Fact]
+    public void DayReportExportWritesTheReportsValues()
+    {
+        Ui.Run(() =>
+        {
+            Ui.Reset();
+            LoadExample("example-collect");
+            var form = new FrmDRCollect { m_iType = 0, m_iCollectType = 3, m_dDate = new DateTime(2025, 3, 14), m_DRID = 42 };
+            form.Show();
+            var path = TempFile("日报表.xls");
+            Ui.OnFileDialog(path);
+            Ui.Field<Button>(form, "btnExport").PerformClick();
+
+            HSSFWorkbook book;
+            using (var stream = File.OpenRead(path)) book = new HSSFWorkbook(stream);
+            var row = book.GetSheetAt(0).GetRow(1);
+            Assert.Equal("进尺", row.GetCell(1).StringCellValue);
+            Assert.Equal(new[] { 40.0, 180, 520, 610, 1480, 1322 }, Enumerable.Range(2, 6).Select(c => row.GetCell(c).NumericCellValue));
+            Assert.Equal(13.33, book.GetSheetAt(0).GetRow(3).GetCell(2).NumericCellValue);
+            Assert.Contains(Ui.Sent(), s => s.StartsWith("INSERT into COST_DailyReport_ValueTotalized") && s.Contains("'D001',520,"));
+        });
+    }
+
     // 批量导入历史日报表 reads the workbook's item codes and day rows into the batch-save call.
     [Fact]
     public void BatchImportSendsTheWorkbooksValues()
