@@ -707,7 +707,6 @@ namespace DailyReport {
                     cell = new PdfPCell(new Phrase(dt_row[i], new iTextSharp.text.Font(chBaseFont, 10)));
                 cell.HorizontalAlignment = Element.ALIGN_LEFT;
                 cell.VerticalAlignment = Element.ALIGN_TOP;
-                cell.Rowspan = 2;
                 if (bBOLD)
                     cell.FixedHeight = 25 * count;
                 else
@@ -752,7 +751,6 @@ namespace DailyReport {
                 PdfPCell cell = new PdfPCell(new Phrase(dt_row[i], chFont));
                 cell.HorizontalAlignment = Element.ALIGN_LEFT;
                 cell.VerticalAlignment = Element.ALIGN_TOP;
-                cell.Rowspan = 2;
                 cell.FixedHeight = 14 * count;
                 
                 if (newuser && i != 0)

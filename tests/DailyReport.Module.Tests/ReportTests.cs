@@ -3,6 +3,7 @@ using System.Diagnostics;
 using System.IO;
 using System.Linq;
 using System.Text;
+using System.Text.RegularExpressions;
 using System.Threading;
 using MimeKit;
 using Xunit;
@@ -34,6 +35,14 @@ public class ReportTests
         return Directory.GetFiles(MailFolder).Except(before).Select(f => MimeMessage.Load(f)).ToArray();
     }
 
+    /// <summary>The PDF's text as laid out, runs of spaces as one.</summary>
+    static string PdfText(string pdf)
+    {
+        var pdftotext = Process.Start(new ProcessStartInfo("pdftotext", "-layout \"" + pdf + "\" -")
+            { UseShellExecute = false, RedirectStandardOutput = true, StandardOutputEncoding = Encoding.UTF8 });
+        return Regex.Replace(pdftotext.StandardOutput.ReadToEnd(), " +", " ");
+    }
+
     static string[] Receivers(MimeMessage mail) =>
         mail.Headers.Where(h => h.Field == "X-Receiver").Select(h => h.Value.Trim()).ToArray();
 
@@ -44,11 +53,12 @@ public class ReportTests
     {
         var mail = Assert.Single(RunExample("Run", "2025-03-14"));
         var pdf = Path.Combine(Example, "研發工作日報_2025-03-14.pdf");
-        var pdftotext = Process.Start(new ProcessStartInfo("pdftotext", "\"" + pdf + "\" -")
-            { UseShellExecute = false, RedirectStandardOutput = true, StandardOutputEncoding = Encoding.UTF8 });
-        var text = pdftotext.StandardOutput.ReadToEnd();
+        var text = PdfText(pdf);
         Assert.Contains("研發工作日報", text);
         Assert.Contains("日期:2025-03-14", text);
+        Assert.Contains("王小明 專案 PDF 表格,字型調整 6hr", text);
+        Assert.Contains("陳美玲 會議 驗收簡報 2hr<*>", text);
+        Assert.Contains("林志豪 今日無資料", text);
 
         Assert.Equal(new[] { "manager@company.example", "admin@company.example", "engineer@company.example", "assistant@company.example" }, Receivers(mail));
         Assert.Equal("<研發-行政>研發工作日報_2025-03-14 auto", mail.Subject);
@@ -60,6 +70,16 @@ public class ReportTests
 
         Assert.Empty(RunExample("Run", "2025-03-15"));
         Assert.False(File.Exists(Path.Combine(Example, "研發工作日報_2025-03-15.pdf")));
+    }
+
+    // A week's report: each category's hours and its share of all hours.
+    [Fact]
+    public void WeekReportHoldsTheCategoriesTotals()
+    {
+        Assert.Single(RunExample("Run", "2025-03-10", "2025-03-14"));
+        var text = PdfText(Path.Combine(Example, "研發工作週報_第11週(2025-03-10~2025-03-14).pdf"));
+        Assert.Contains("專案 45 84.91%", text);
+        Assert.Contains("報表系統 18 33.96%", text);
     }
 
     // The reminder goes to each person with no row that day and a usable address, admin copied:
