@@ -1,7 +1,7 @@
 // Host example: does the ERP shell's part for the daily-report module and no more. It sets the
-// login values, loads the database stand-in's tables from the CSV files of a folder (one table per
-// file, named as the file; the first line holds the column names), opens one of the module's
-// screens, and prints each statement the screen sends.
+// login values, loads its texts (Texts.csv beside the exe) and the database stand-in's tables from
+// the CSV files of a folder (one table per file, named as the file; the first line holds the column
+// names), opens one of the module's screens, and prints each statement the screen sends.
 //
 //   ZhiBan.exe <folder> FrmDRList | FrmDRUpload | FrmBaseDataSet
 //   ZhiBan.exe <folder> FrmScheduleArtificial | FrmScheduleElectricityFees | FrmScheduleMaterial <date>
@@ -33,6 +33,7 @@ namespace ZhiBan
             Common.CurrentUserName = "admin";
             Common.CurrentUserID = 1;
             Common.CurrentLanguage = "zh-CN";
+            LoadTexts();
             Load(args[0]);
 
             Console.OutputEncoding = System.Text.Encoding.UTF8;
@@ -60,15 +61,25 @@ namespace ZhiBan
                 case "FrmScheduleElectricityFees": return new FrmScheduleElectricityFees { m_date = date, m_operate = 1 };
                 case "FrmScheduleMaterial": return new FrmScheduleMaterial { m_date = date, m_operate = 1 };
                 case "FrmDRCollect":
+                    int type = int.Parse(args[2]), mode = int.Parse(args[3]);
+                    // A report opened to view gets FrmDRList's layout type (0 for types 2 and 3) and its real type.
                     return new FrmDRCollect
                     {
-                        m_iType = int.Parse(args[2]),
-                        m_iCollectType = int.Parse(args[3]),
+                        m_iType = mode == 3 && (type == 2 || type == 3) ? 0 : type,
+                        m_iType_Real = mode == 3 ? type : 0,
+                        m_iCollectType = mode,
                         m_dDate = date,
                         m_DRID = args.Length > 5 ? decimal.Parse(args[5], CultureInfo.InvariantCulture) : -1
                     };
                 default: return null;
             }
+        }
+
+        /// <summary>The host's texts, a key and its text on each line of Texts.csv, for GetMsg.</summary>
+        static void LoadTexts()
+        {
+            foreach (var line in File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Texts.csv")))
+                ZhiBanCommon.Form.Texts[line.Substring(0, line.IndexOf(','))] = line.Substring(line.IndexOf(',') + 1);
         }
 
         /// <summary>Registers the folder's tables: "<name>.csv" answers the statements that read

@@ -41,7 +41,7 @@ namespace DailyReport.DailyReport
         private void FrmDRItemDetail_Load(object sender, EventArgs e)
         {
             this.Text = m_cItemName + " " + m_dDate.ToString("yyyy-MM-dd");
-            string sql = "select D.iValue 数值, V.DailyDate 日期, D.cMemo 备注 "
+            string sql = "select V.DailyDate 日期, D.iValue 数值, D.cMemo 备注 "
                        + "from dbo.COST_DailyReport_ValueDetail D "
                        + "inner join dbo.COST_DailyReport_Value V on D.DRTVID=V.ID "
                        + "inner join dbo.COST_DailyReport_Item I on D.ItemID=I.ID "

@@ -1,9 +1,10 @@
 // Stand-in for the shell's database access (Common.Data), which sends T-SQL to SQL Server and its
 // stored procedures; neither can be had here. It keeps every statement it is sent, in order, and
 // answers a query, as the database would, from the result table registered for what the statement
-// reads: the procedure it executes, else the table it selects from (that of its first selected
-// column, else the first after FROM), else the function a plain select calls; with an empty result
-// when nothing is registered under that name. Statements that change data are recorded and succeed.
+// reads: the procedure it executes, else the table it selects from (the one whose result has the
+// columns it selects, else that of its first selected column, else the first after FROM), else the
+// function a plain select calls; with an empty result when nothing is registered under that name.
+// Statements that change data are recorded and succeed.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -40,7 +41,8 @@ namespace TELLEVAN.DataBase
         }
 
         /// <summary>The procedure the statement executes (with EXEC, or named first in the batch), else
-        /// the table it selects from: that of the first selected column's alias (B in "select B.x from
+        /// the table it selects from: among those it reads, the one whose registered result has every
+        /// column it selects, else that of the first selected column's alias (B in "select B.x from
         /// T A join U B"), else the first table or table function after FROM; else the function a
         /// select without FROM calls; "" when it reads none.</summary>
         static string Source(string sql)
@@ -55,6 +57,14 @@ namespace TELLEVAN.DataBase
             var from = Regex.Match(sql, @"\bfrom\s" + name, ignoreCase);
             if (from.Success)
             {
+                var selected = Regex.Match(sql, @"\bselect\s+(?:top\s+\d+\s+)?(.*?)\bfrom\s", ignoreCase | RegexOptions.Singleline).Groups[1].Value
+                                    .Split(',').Select(c => Regex.Match(c, @"(\w+)\]?\s*$").Groups[1].Value).ToArray();
+                foreach (Match read in Regex.Matches(sql, @"\b(?:from|join)\s" + name, ignoreCase))
+                {
+                    DataTable[] tables;
+                    if (results.TryGetValue(read.Groups[1].Value, out tables) && selected.All(c => tables[0].Columns.Contains(c)))
+                        return read.Groups[1].Value;
+                }
                 var alias = Regex.Match(sql, @"\bselect\s+(?:top\s+\d+\s+)?(?:\w+\()*\[?(\w+)\]?\.\[?\w", ignoreCase);
                 var aliased = alias.Success ? Regex.Match(sql, @"\b(?:from|join)\s" + name + @"\s+(?:as\s+)?" + Regex.Escape(alias.Groups[1].Value) + @"\b", ignoreCase) : Match.Empty;
                 return (aliased.Success ? aliased : from).Groups[1].Value;

@@ -54,7 +54,8 @@ public class ExcelTests
         });
     }
 
-    // 导出 of a viewed day report writes the example report's visible columns into a workbook.
+    // 导出 of a viewed day report writes the example report's visible columns into a workbook;
+    // 查看明细 on its 材料费 lists the item's detail rows, date first.
     [Fact]
     public void DayReportExportWritesTheReportsValues()
     {
@@ -75,6 +76,21 @@ public class ExcelTests
             Assert.Equal(new[] { 40.0, 180, 520, 610, 1480, 1322 }, Enumerable.Range(2, 6).Select(c => row.GetCell(c).NumericCellValue));
             Assert.Equal(13.33, book.GetSheetAt(0).GetRow(3).GetCell(2).NumericCellValue);
             Assert.Contains(Ui.Sent(), s => s.StartsWith("INSERT into COST_DailyReport_ValueTotalized") && s.Contains("'D001',520,"));
+
+            var grid = Ui.Field<ZhiBanCommon.MyC1FlexGrid>(form, "dg1");
+            grid.Select(Enumerable.Range(1, grid.Rows.Count - 1).Single(r => Convert.ToString(grid[r, "ItemCode2"]) == "D157"), 1);
+            string[] columns = null;
+            object[] first = null;
+            Ui.OnForm<FrmDRItemDetail>(d =>
+            {
+                var detail = Ui.Field<ZhiBanCommon.MyC1FlexGrid>(d, "dg1");
+                columns = Enumerable.Range(1, detail.Cols.Count - 1).Select(c => detail.Cols[c].Name).ToArray();
+                first = Enumerable.Range(1, detail.Cols.Count - 1).Select(c => detail[1, c]).ToArray();
+                d.Close();
+            });
+            Ui.Call(form, "查看明细ToolStripMenuItem_Click");
+            Assert.Equal(new[] { "日期", "数值", "备注" }, columns);
+            Assert.Equal(new object[] { "2025-03-01", "1210.5", "钻头" }, first);
         });
     }
 

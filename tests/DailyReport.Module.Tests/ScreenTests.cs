@@ -1,5 +1,6 @@
 using System;
 using System.Linq;
+using System.Reflection;
 using System.Windows.Forms;
 using DailyReport.DailyReport;
 using Xunit;
@@ -7,17 +8,19 @@ using Data = TELLEVAN.DataBase.Data;
 
 public class ScreenTests
 {
-    // 查询 fills the day list from the list procedure; a click on a day fills that day's reports.
+    // 查询 fills the day list from the list procedure; a click on a day fills that day's reports;
+    // 删除 of an unsubmitted day report asks with the host's text, then deletes the day's report.
     [Fact]
     public void DayListQueryAndDayClickFillTheGrids()
     {
         Ui.Run(() =>
         {
             Ui.Reset();
+            Type.GetType("ZhiBan.Program, ZhiBan").GetMethod("LoadTexts", BindingFlags.NonPublic | BindingFlags.Static).Invoke(null, null);
             Data.Register("DATEADD", Ui.Table("d", new object[] { "2026-12-14" }));
             Data.Register("HD_sp_DailyReport_GetDRList_Left", Ui.Table("日期,星期,状态,日报表状态编号,星期中文",
                 new object[] { "2026-12-13", "Sun", "已提交", "3", "星期日" }, new object[] { "2026-12-14", "Mon", "未汇总", "0", "星期一" }));
-            Data.Register("COST_DailyReport_Value", Ui.Table("ID,类型编号,类型,状态编号,状态", new object[] { "5", "0", "日报表", "3", "已提交" }));
+            Data.Register("COST_DailyReport_Value", Ui.Table("ID,类型编号,类型,状态编号,状态", new object[] { "5", "0", "日报表", "1", "未提交" }));
             var form = new FrmDRList();
             form.Show();
             Ui.Field<Button>(form, "btnQuery").PerformClick();
@@ -32,6 +35,11 @@ public class ScreenTests
             var right = Ui.Field<ZhiBanCommon.MyC1FlexGrid>(form, "dgRight");
             Assert.Equal("日报表", right[1, "类型"]);
             Assert.Contains("DailyDate='2026-12-13 00:00:00'", Ui.Sent().Last());
+
+            right.Select(1, right.Cols.IndexOf("类型"));
+            Ui.Call(form, "删除ToolStripMenuItem_Click");
+            Assert.Equal(new[] { "确定要删除日报表吗?", "删除成功！" }, Ui.Messages);
+            Assert.Contains("delete from dbzhiban.dbo.COST_DailyReport_Value where iType=0 and istatus=1 and DailyDate='2026-12-13 00:00:00'", Ui.Sent());
         });
     }
 
