@@ -130,7 +130,7 @@ Partial Class FrmDigState
         '
         Me.btnCalcTotal.Location = New System.Drawing.Point(474, 93)
         Me.btnCalcTotal.Name = "btnCalcTotal"
-        Me.btnCalcTotal.Size = New System.Drawing.Size(100, 23)
+        Me.btnCalcTotal.Size = New System.Drawing.Size(100, 25)
         Me.btnCalcTotal.TabIndex = 12
         Me.btnCalcTotal.Text = "累計計算"
         Me.btnCalcTotal.UseVisualStyleBackColor = True
@@ -139,7 +139,7 @@ Partial Class FrmDigState
         '
         Me.btnCalcToday.Location = New System.Drawing.Point(474, 51)
         Me.btnCalcToday.Name = "btnCalcToday"
-        Me.btnCalcToday.Size = New System.Drawing.Size(100, 23)
+        Me.btnCalcToday.Size = New System.Drawing.Size(100, 25)
         Me.btnCalcToday.TabIndex = 11
         Me.btnCalcToday.Text = "本日計算"
         Me.btnCalcToday.UseVisualStyleBackColor = True

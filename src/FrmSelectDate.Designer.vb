@@ -48,7 +48,7 @@ Partial Class FrmSelectDate
         Me.BtnCancel.Font = New System.Drawing.Font("MS UI Gothic", 14.0!)
         Me.BtnCancel.Location = New System.Drawing.Point(165, 149)
         Me.BtnCancel.Name = "BtnCancel"
-        Me.BtnCancel.Size = New System.Drawing.Size(98, 44)
+        Me.BtnCancel.Size = New System.Drawing.Size(106, 44)
         Me.BtnCancel.TabIndex = 2
         Me.BtnCancel.Text = "キャンセル"
         Me.BtnCancel.UseVisualStyleBackColor = True

@@ -71,14 +71,14 @@ namespace DailyReport.DailyReport
             this.btnCollect.Location = new System.Drawing.Point(8, 524);
             this.btnCollect.Anchor = System.Windows.Forms.AnchorStyles.Bottom | System.Windows.Forms.AnchorStyles.Left;
             this.btnCollect.Name = "btnCollect";
-            this.btnCollect.Size = new System.Drawing.Size(70, 28);
+            this.btnCollect.Size = new System.Drawing.Size(64, 28);
             this.btnCollect.Text = "汇总";
             this.btnCollect.Click += new System.EventHandler(this.btnCollect_Click);
             this.Controls.Add(this.btnCollect);
-            this.btnImportLastYear.Location = new System.Drawing.Point(81, 524);
+            this.btnImportLastYear.Location = new System.Drawing.Point(75, 524);
             this.btnImportLastYear.Anchor = System.Windows.Forms.AnchorStyles.Bottom | System.Windows.Forms.AnchorStyles.Left;
             this.btnImportLastYear.Name = "btnImportLastYear";
-            this.btnImportLastYear.Size = new System.Drawing.Size(70, 28);
+            this.btnImportLastYear.Size = new System.Drawing.Size(76, 28);
             this.btnImportLastYear.Text = "导入上年同期";
             this.btnImportLastYear.Click += new System.EventHandler(this.btnImportLastYear_Click);
             this.Controls.Add(this.btnImportLastYear);
