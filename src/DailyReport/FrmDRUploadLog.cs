@@ -22,6 +22,7 @@ namespace DailyReport.DailyReport
             this.dg1 = new ZhiBanCommon.MyC1FlexGrid();
             this.SuspendLayout();
             this.dg1.AllowEditing = false;
+            this.dg1.AutoResize = true;
             this.dg1.Dock = DockStyle.Fill;
             this.dg1.Name = "dg1";
             this.ClientSize = new System.Drawing.Size(760, 360);

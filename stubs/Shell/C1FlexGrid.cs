@@ -428,7 +428,8 @@ namespace C1.Win.C1FlexGrid
         public CellStyle GetCellStyle(int row, int col) { CellStyle s; return cellStyles.TryGetValue(Key(row, col), out s) ? s : null; }
         static long Key(int row, int col) { return ((long)row << 32) | (uint)col; }
 
-        /// <summary>Binding to a DataTable (or a DataView, or a DataSet's first table) fills the grid from it.</summary>
+        /// <summary>Binding to a DataTable (or a DataView, or a DataSet's first table) fills the grid from it;
+        /// with AutoResize the columns then fit their text.</summary>
         public object DataSource
         {
             get { return dataSource; }
@@ -461,6 +462,7 @@ namespace C1.Win.C1FlexGrid
                 }
                 finally { syncing = false; }
                 SyncView();
+                if (AutoResize) AutoSizeCols();
             }
         }
 
