@@ -199,6 +199,7 @@ namespace DailyReport.DailyReport
             this.dg1.BeforeResizeColumn += new C1.Win.C1FlexGrid.RowColEventHandler(this.dg1_BeforeResizeColumn);
             this.dg1.Click += new System.EventHandler(this.dg1_Click);
             this.dg.AllowEditing = false;
+            this.dg.AutoResize = true;
             this.dg.Name = "dg";
             this.dg.Size = new System.Drawing.Size(600, 95);
             this.dg.Visible = false;

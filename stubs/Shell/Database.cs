@@ -42,7 +42,8 @@ namespace TELLEVAN.DataBase
 
         /// <summary>The procedure the statement executes (with EXEC, or named first in the batch), else
         /// the table it selects from: among those it reads, the one whose registered result has every
-        /// column it selects, else that of the first selected column's alias (B in "select B.x from
+        /// column that its first select setting no variable returns (its list split at the commas
+        /// outside parentheses), else that of the first selected column's alias (B in "select B.x from
         /// T A join U B"), else the first table or table function after FROM; else the function a
         /// select without FROM calls; "" when it reads none.</summary>
         static string Source(string sql)
@@ -57,8 +58,8 @@ namespace TELLEVAN.DataBase
             var from = Regex.Match(sql, @"\bfrom\s" + name, ignoreCase);
             if (from.Success)
             {
-                var selected = Regex.Match(sql, @"\bselect\s+(?:top\s+\d+\s+)?(.*?)\bfrom\s", ignoreCase | RegexOptions.Singleline).Groups[1].Value
-                                    .Split(',').Select(c => Regex.Match(c, @"(\w+)\]?\s*$").Groups[1].Value).ToArray();
+                var selected = Regex.Split(Regex.Match(sql, @"\bselect(?>\s+(?:top\s+\d+\s+)?)(?!@)(.*?)\bfrom\s", ignoreCase | RegexOptions.Singleline).Groups[1].Value,
+                                           @",(?=(?:[^()]|\((?<d>)|\)(?<-d>))*$)").Select(c => Regex.Match(c, @"(\w+)\]?\s*$").Groups[1].Value).ToArray();
                 foreach (Match read in Regex.Matches(sql, @"\b(?:from|join)\s" + name, ignoreCase))
                 {
                     DataTable[] tables;

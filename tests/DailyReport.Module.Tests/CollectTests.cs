@@ -100,4 +100,29 @@ public class CollectTests
             Assert.DoesNotContain(Ui.Sent(), s => s.Contains("HD_sp_DailyReport_Submit"));
         });
     }
+
+    // 审批流程 of a report opened to view: the grid beside the button holds the flow that the batch
+    // selects after setting its variable, the 提交日报 row and the approval steps.
+    [Fact]
+    public void ApprovalFlowShowsTheSubmitRowAndTheSteps()
+    {
+        Ui.Run(() =>
+        {
+            Ui.Reset();
+            Data.Register("HD_sp_DailyReport_DRSearch", Report("10"), Ui.Table("memo", new object[] { "" }));
+            Data.Register("COST_DailyReport_Value", Ui.Table("ApproverID,iExchangeRate", new object[] { "9", "6.9" }));
+            Data.Register("oo_StepState", Ui.Table("顺序,岗位,意见说明,操作时间",
+                new object[] { "0", "统计员", "提交日报", "2026-12-13 18:20:05" },
+                new object[] { "1", "项目经理", "同意", "2026-12-14 09:12:40" }));
+            var f = Open(3, 42);
+            Ui.Field<Button>(f.Form, "btnShenPiStatus_SP").PerformClick();
+
+            var flow = Ui.Field<ZhiBanCommon.MyC1FlexGrid>(f.Form, "dg");
+            Assert.True(flow.Visible);
+            Assert.Equal(3, flow.Rows.Count);
+            Assert.Equal("提交日报", Convert.ToString(flow[1, "意见说明"]));
+            Assert.Equal("项目经理", Convert.ToString(flow[2, "岗位"]));
+            Assert.Contains(Ui.Sent(), s => s.Contains("select @sysFlStID=ApproverID from COST_DailyReport_Value where ID = 42"));
+        });
+    }
 }
