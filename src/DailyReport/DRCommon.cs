@@ -757,7 +757,7 @@ namespace DailyReport.DailyReport
 
 
                 //替换表达式中的变量
-                for (int j = 1; j < dt.Rows.Count; j++)
+                for (int j = 0; j < dt.Rows.Count; j++)
                 {
                     string formularString = Converter.ParseToString(dt.Rows[j]["FormulaValue"].ToString());
 

@@ -55,7 +55,8 @@ public class UploadTests
         });
     }
 
-    // 上报 writes the five CSV files of the chosen report, sends them, and records status and log.
+    // 上报 writes the five CSV files of the chosen report, its first row's formula worked out too,
+    // sends them, and records status and log.
     [Fact]
     public void UploadWritesSendsAndLogsTheReport()
     {
@@ -70,9 +71,9 @@ public class UploadTests
             Data.Register("getdate", Ui.Table("d", new object[] { "2026-12-14" }));
             Data.Register("COST_DailyReport_Value", Ui.Table("DailyDate,dCancelUploadDate,dUploadDate", new object[] { "2026-12-13", "", "2026-12-14 10:00:00" }));
             Data.Register("HD_sp_DailyReport_DRSearch", Ui.Table("一级项目,项目,单位,当日,调整后,月调整前,年调整前,ItemCode2,cFormula,cUseFormula,FormulaValue,iDecimalDigit2,cFree3,年调整后,bModify2",
+                new object[] { "台效", "台效", "m/台班", "", "", "", "", "D003", "~D001~/~D002~", "", "", "2", "0", "", "0" },
                 new object[] { "进尺", "进尺", "m", "10", "300", "300", "3000", "D001", "", "", "", "2", "0", "3000", "1" },
-                new object[] { "台班", "台班", "台班", "4", "120", "120", "1200", "D002", "", "", "", "2", "0", "1200", "1" },
-                new object[] { "台效", "台效", "m/台班", "", "", "", "", "D003", "~D001~/~D002~", "", "", "2", "0", "", "0" }));
+                new object[] { "台班", "台班", "台班", "4", "120", "120", "1200", "D002", "", "", "", "2", "0", "1200", "1" }));
             Data.Register("HD_sp_DailyReport_GetScheduleArtificial", Ui.Table("车间部门,生产工人人数", new object[] { "钻探一队", "12" }));
             Data.Register("HD_sp_DailyReport_GetScheduleElectricityFees", Ui.Table("部门,电费", new object[] { "钻探一队", "280" }));
             Data.Register("HD_sp_DailyReport_GetScheduleMaterial", Ui.Table("材料名称,数量,当日金额,cCode,cCode2,iDecimalDigit",
@@ -86,8 +87,8 @@ public class UploadTests
 
             var sent = Path.Combine(folder, "P01");
             var report = File.ReadAllLines(Path.Combine(sent, "P01.csv"), Encoding.UTF8);
-            Assert.Equal("利润中心,项目,标识，标记,D001,D002,D003,", report[1]);
-            Assert.Equal("P01,20261213,,300.00,120.00,2.5,", report[2]);
+            Assert.Equal("利润中心,项目,标识，标记,D003,D001,D002,", report[1]);
+            Assert.Equal("P01,20261213,,2.5,300.00,120.00,", report[2]);
             var material = File.ReadAllText(Path.Combine(sent, "P01.cailiao.csv"));
             Assert.Contains("\t钻头", material);
             Assert.Contains("\t小计,\t,\t1200.00", material);
