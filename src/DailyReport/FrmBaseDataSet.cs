@@ -108,7 +108,7 @@ namespace DailyReport.DailyReport
 					thetext.OnlyNumber=true;
 					// A separate style per row, because each row has its own decimal-digit limit;
 					// style names "style1", "style2", ... must stay unique.
-					C1.Win.C1FlexGrid.CellStyle mystyle=dg1.Styles.Add("style"+i);
+					C1.Win.C1FlexGrid.CellStyle mystyle=dg1.Styles.Contains("style"+i)?dg1.Styles["style"+i]:dg1.Styles.Add("style"+i);
 					mystyle.Editor=thetext;
 					// Column 4 is the 数据 column once addSequenceC1 has made column 0 the
 					// row-number column; changing the query's column order moves this target.
@@ -194,9 +194,9 @@ namespace DailyReport.DailyReport
                         }
 						cMemo=dg1.Rows[i]["备注"].ToString();
 						sql="insert into dbo.COST_BaseItem_Value(iSource,cCode,iValue,cMemo)";
-						// The decimal is concatenated with the current culture's formatting, so a
-						// culture that writes a comma decimal separator produces invalid SQL.
-						sql+=" values("+iSource+",'"+cCode.Replace("'","''")+"',"+iValue+",'"+cMemo.Replace("'","''")+"')";
+						// The decimal is concatenated with invariant formatting, so the SQL always
+						// uses a dot decimal separator whatever the current culture.
+						sql+=" values("+iSource+",'"+cCode.Replace("'","''")+"',"+iValue.ToString(System.Globalization.CultureInfo.InvariantCulture)+",'"+cMemo.Replace("'","''")+"')";
 						al.Add(sql);
 					}
 
@@ -226,7 +226,7 @@ namespace DailyReport.DailyReport
                         }
 						cMemo=dg1.Rows[i]["备注"].ToString();
 						sql="insert into dbo.COST_BaseItem_Value(iSource,cCode,iValue,cMemo)";
-						sql+=" values("+iSource+",'"+cCode.Replace("'","''")+"',"+iValue+",'"+cMemo.Replace("'","''")+"')";
+						sql+=" values("+iSource+",'"+cCode.Replace("'","''")+"',"+iValue.ToString(System.Globalization.CultureInfo.InvariantCulture)+",'"+cMemo.Replace("'","''")+"')";
 						al.Add(sql);
 					}
 				}
