@@ -468,6 +468,14 @@ namespace DailyReport.DailyReport
                         GC.Collect();
                         GC.Collect();
                     }
+                    else if (excelApp != null)
+                    {
+                        excelApp.Quit();
+                        if (Marshal.IsComObject(excelApp)) Marshal.ReleaseComObject(excelApp);
+                        excelApp = null;
+                        GC.Collect();
+                        GC.Collect();
+                    }
                 }
                 #endregion
             }
