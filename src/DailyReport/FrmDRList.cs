@@ -844,7 +844,7 @@ namespace DailyReport.DailyReport
                         strXml = strXml + " sDailyDate=\"" + strDate + "\"";
                         strXml = strXml + " DailyDate=\"" + strDailyDate + "\"";
                         strXml = strXml + " ItemCode=\"" + sValue + "\"";
-                        strXml = strXml + " iValue=\"" + dEValue + "\"";
+                        strXml = strXml + " iValue=\"" + dEValue.ToString(System.Globalization.CultureInfo.InvariantCulture) + "\"";
                         strXml = strXml + " />";
                         iValue++;
                     }
@@ -1063,7 +1063,7 @@ namespace DailyReport.DailyReport
         }
 
         /// <summary>
-        /// Only daily reports (type 0) in status 1 can be deleted. Other types pass the check. The
+        /// Only daily reports (type 0) in status 1 can be deleted. Other types are refused. The
         /// delete statements themselves are limited to type 0 in status 1 on m_dDate, so rows of
         /// other types are not removed.
         /// </summary>
@@ -1087,10 +1087,15 @@ namespace DailyReport.DailyReport
                         return;
                     }
                 }
+                else
+                {
+                    System.Windows.Forms.MessageBox.Show(GetMsg("msg_msg_FrmDRList_delmsg2"));
+                    return;
+                }
             }
             System.Windows.Forms.DialogResult dr = System.Windows.Forms.MessageBox.Show(GetMsg("msg_msg_FrmDRList_delmsg3"), "",
-                                                System.Windows.Forms.MessageBoxButtons.OK,
-                                                System.Windows.Forms.MessageBoxIcon.Information);
+                                                System.Windows.Forms.MessageBoxButtons.YesNo,
+                                                System.Windows.Forms.MessageBoxIcon.Question);
 
             if (dr == System.Windows.Forms.DialogResult.No)
             {

@@ -9,7 +9,8 @@ using Data = TELLEVAN.DataBase.Data;
 public class ScreenTests
 {
     // 查询 fills the day list from the list procedure; a click on a day fills that day's reports;
-    // 删除 of an unsubmitted day report asks with the host's text, then deletes the day's report.
+    // 删除 of an unsubmitted day report asks with the host's text, then deletes the day's report;
+    // 删除 of another type's report is refused and deletes nothing.
     [Fact]
     public void DayListQueryAndDayClickFillTheGrids()
     {
@@ -20,7 +21,8 @@ public class ScreenTests
             Data.Register("DATEADD", Ui.Table("d", new object[] { "2026-12-14" }));
             Data.Register("HD_sp_DailyReport_GetDRList_Left", Ui.Table("日期,星期,状态,日报表状态编号,星期中文",
                 new object[] { "2026-12-13", "Sun", "已提交", "3", "星期日" }, new object[] { "2026-12-14", "Mon", "未汇总", "0", "星期一" }));
-            Data.Register("COST_DailyReport_Value", Ui.Table("ID,类型编号,类型,状态编号,状态", new object[] { "5", "0", "日报表", "1", "未提交" }));
+            Data.Register("COST_DailyReport_Value", Ui.Table("ID,类型编号,类型,状态编号,状态",
+                new object[] { "5", "0", "日报表", "1", "未提交" }, new object[] { "6", "2", "月调整", "1", "未提交" }));
             var form = new FrmDRList();
             form.Show();
             Ui.Field<Button>(form, "btnQuery").PerformClick();
@@ -36,6 +38,12 @@ public class ScreenTests
             Assert.Equal("日报表", right[1, "类型"]);
             Assert.Contains("DailyDate='2026-12-13 00:00:00'", Ui.Sent().Last());
 
+            right.Select(2, right.Cols.IndexOf("类型"));
+            Ui.Call(form, "删除ToolStripMenuItem_Click");
+            Assert.Equal(new[] { "日报表的状态为未提交时，才允许删除！" }, Ui.Messages);
+            Assert.DoesNotContain(Ui.Sent(), s => s.StartsWith("delete"));
+
+            Ui.Messages.Clear();
             right.Select(1, right.Cols.IndexOf("类型"));
             Ui.Call(form, "删除ToolStripMenuItem_Click");
             Assert.Equal(new[] { "确定要删除日报表吗?", "删除成功！" }, Ui.Messages);
