@@ -2,6 +2,7 @@ using System;
 using Excel = Microsoft.Office.Interop.Excel;
 using System.Drawing;
 using System.Collections;
+using System.Globalization;
 using System.ComponentModel;
 using System.Windows.Forms;
 using C1.Win.C1FlexGrid;
@@ -227,8 +228,7 @@ namespace DailyReport.DailyReport
                 // is looked up first so that Save updates it. If none is found the ID stays 0 and
                 // Save inserts.
                 string sSql = "select ID from dbo.COST_Schedule where iType = 3 and istatus =1 and DailyDate = '" + m_date + "'";
-                // Convert.ToInt16 throws once an ID goes above 32767.
-                m_ScheduleID = Convert.ToInt16(Tools.GetNum(Common.Data.GetOneResult(sSql)));
+                m_ScheduleID = Convert.ToInt32(Tools.GetNum(Common.Data.GetOneResult(sSql)));
                 getdata(1);
             }
             else if (m_operate == 2)
@@ -261,8 +261,8 @@ namespace DailyReport.DailyReport
                 // iType 0 fills the grid with freshly collected figures instead of the saved ones.
                 getdata(0);
 
-                string sSql = "select ID from dbo.COST_Schedule where iType = 3 and istatus =1 and DailyDate = '" + m_date + "'";
-                m_ScheduleID = Convert.ToInt16(Tools.GetNum(Common.Data.GetOneResult(sSql)));
+                string sSql = "select ID from dbo.COST_Schedule where iType = 3 and istatus =1 and DailyDate = '" + this.dateTimePicker1.Value.ToString() + "'";
+                m_ScheduleID = Convert.ToInt32(Tools.GetNum(Common.Data.GetOneResult(sSql)));
                 ArrayList sArrayList = new ArrayList();
 
                 //判断人工附表是否存在,存在则不再做相关操作
@@ -306,10 +306,10 @@ namespace DailyReport.DailyReport
                     dUnproduceNumber = Common.ParseStringToDecimal(dg1.Rows[i]["非生产工人人数"].ToString());
                     if (m_ScheduleID == 0)
                         sSql = "insert into dbo.COST_Schedule_Artificial(SDID,cDeptCode,iproduceNumber,iUnproduceNumber)"
-                               + "values(IDENT_CURRENT('dbzhiban.dbo.COST_Schedule'),'" + sCDeptCode + "'," + dProduceNumber + "," + dUnproduceNumber + ")";
+                               + "values(IDENT_CURRENT('dbzhiban.dbo.COST_Schedule'),'" + sCDeptCode + "'," + dProduceNumber.ToString(CultureInfo.InvariantCulture) + "," + dUnproduceNumber.ToString(CultureInfo.InvariantCulture) + ")";
                     else
                         sSql = "insert into dbo.COST_Schedule_Artificial(SDID,cDeptCode,iproduceNumber,iUnproduceNumber)"
-                               + "values(" + m_ScheduleID + ",'" + sCDeptCode + "'," + dProduceNumber + "," + dUnproduceNumber + ")";
+                               + "values(" + m_ScheduleID + ",'" + sCDeptCode + "'," + dProduceNumber.ToString(CultureInfo.InvariantCulture) + "," + dUnproduceNumber.ToString(CultureInfo.InvariantCulture) + ")";
                     sArrayList.Add(sSql);
 
                 }
@@ -545,10 +545,10 @@ namespace DailyReport.DailyReport
                     dUnproduceNumber = Common.ParseStringToDecimal(dg1.Rows[i]["非生产工人人数"].ToString());
                     if (m_ScheduleID == 0)
                         sSql = "insert into dbo.COST_Schedule_Artificial(SDID,cDeptCode,iproduceNumber,iUnproduceNumber)"
-                               + "values(IDENT_CURRENT('dbzhiban.dbo.COST_Schedule'),'" + sCDeptCode + "'," + dProduceNumber + "," + dUnproduceNumber + ")";
+                               + "values(IDENT_CURRENT('dbzhiban.dbo.COST_Schedule'),'" + sCDeptCode + "'," + dProduceNumber.ToString(CultureInfo.InvariantCulture) + "," + dUnproduceNumber.ToString(CultureInfo.InvariantCulture) + ")";
                     else
                         sSql = "insert into dbo.COST_Schedule_Artificial(SDID,cDeptCode,iproduceNumber,iUnproduceNumber)"
-                               + "values(" + m_ScheduleID + ",'" + sCDeptCode + "'," + dProduceNumber + "," + dUnproduceNumber + ")";
+                               + "values(" + m_ScheduleID + ",'" + sCDeptCode + "'," + dProduceNumber.ToString(CultureInfo.InvariantCulture) + "," + dUnproduceNumber.ToString(CultureInfo.InvariantCulture) + ")";
 
                     sArrayList.Add(sSql);
 
@@ -568,7 +568,7 @@ namespace DailyReport.DailyReport
 
                         if (m_ScheduleID == 0)
                         {
-                            m_ScheduleID = Common.ParseToInt32(Common.Data.GetOneResult("select IDENT_CURRENT('dbzhiban.dbo.COST_Schedule')"));
+                            m_ScheduleID = Common.ParseToInt32(Common.Data.GetOneResult("select ID from dbo.COST_Schedule where iType = 3 and istatus =1 and DailyDate = '" + this.dateTimePicker1.Value.ToString() + "'"));
                         }
                         // After saving, the grid reloads the stored figures with iType 1, so it
                         // shows what was actually written.
@@ -690,7 +690,7 @@ namespace DailyReport.DailyReport
                 excel.ActiveWindow.SplitRow = 1;
                 excel.ActiveWindow.FreezePanes = true;
                 range.RowHeight = 18;
-                workBook.SaveAs(saveFileDialog.FileName, Excel.XlFileFormat.xlAddIn, missing, missing, missing, missing, Excel.XlSaveAsAccessMode.xlNoChange, missing, missing, missing, missing, missing);
+                workBook.SaveAs(saveFileDialog.FileName, Excel.XlFileFormat.xlWorkbookNormal, missing, missing, missing, missing, Excel.XlSaveAsAccessMode.xlNoChange, missing, missing, missing, missing, missing);
                 string msg = GetMsg("msg_dzd_success");
                 if (msg.ToLower() == "not found") msg = "导出成功！";
                 System.Windows.Forms.MessageBox.Show(msg);
