@@ -4,6 +4,7 @@ using System.Collections;
 using System.ComponentModel;
 using System.Data;
 using System.Drawing;
+using System.Globalization;
 using System.Text;
 using System.Windows.Forms;
 using YCH.DataBase;
@@ -311,7 +312,7 @@ namespace DailyReport.DailyReport
                 dateTimePicker1.Value = Convert.ToDateTime(sCollectDate);
                 getdata(0);
                 string sSql = "";
-                sSql = "select ID from dbo.COST_Schedule where iType = 2 and istatus =1 and DailyDate = '" + m_date + "'";
+                sSql = "select ID from dbo.COST_Schedule where iType = 2 and istatus =1 and DailyDate = '" + dateTimePicker1.Value.ToString() + "'";
                 m_ScheduleID = Common.ParseToInt32(Common.Data.GetOneResult(sSql));
                 ArrayList arrList = new ArrayList();
                 string sMsg, BMBH;
@@ -363,12 +364,12 @@ namespace DailyReport.DailyReport
                     if (m_ScheduleID == 0)
                     {
                         sSql = "insert into dbo.COST_Schedule_ElectricityFees(SDID,cDeptCode,iDegrees,iOutput,iElectricityFees,iPowerLoss,cMemo)";
-                        sSql = sSql + "values(IDENT_CURRENT('dbzhiban.dbo.COST_Schedule'),'" + BMBH + "'," + Degrees + "," + Output + "," + ElectricityFees + "," + PowerLoss + ",'" + Memo + "')";
+                        sSql = sSql + "values(IDENT_CURRENT('dbzhiban.dbo.COST_Schedule'),'" + BMBH + "'," + Degrees.ToString(CultureInfo.InvariantCulture) + "," + Output.ToString(CultureInfo.InvariantCulture) + "," + ElectricityFees.ToString(CultureInfo.InvariantCulture) + "," + PowerLoss.ToString(CultureInfo.InvariantCulture) + ",'" + Memo + "')";
                     }
                     else
                     {
                         sSql = "insert into dbo.COST_Schedule_ElectricityFees(SDID,cDeptCode,iDegrees,iOutput,iElectricityFees,iPowerLoss,cMemo)";
-                        sSql = sSql + "values(" + m_ScheduleID + ",'" + BMBH + "'," + Degrees + "," + Output + "," + ElectricityFees + "," + PowerLoss + ",'" + Memo + "')";
+                        sSql = sSql + "values(" + m_ScheduleID + ",'" + BMBH + "'," + Degrees.ToString(CultureInfo.InvariantCulture) + "," + Output.ToString(CultureInfo.InvariantCulture) + "," + ElectricityFees.ToString(CultureInfo.InvariantCulture) + "," + PowerLoss.ToString(CultureInfo.InvariantCulture) + ",'" + Memo + "')";
                     }
                     arrList.Add(sSql);
                 }
@@ -671,12 +672,12 @@ namespace DailyReport.DailyReport
                     if (m_ScheduleID == 0)
                     {
                         sSql = "insert into dbo.COST_Schedule_ElectricityFees(SDID,cDeptCode,iDegrees,iOutput,iElectricityFees,iPowerLoss,cMemo)";
-                        sSql = sSql + "values(IDENT_CURRENT('dbzhiban.dbo.COST_Schedule'),'" + BMBH + "'," + Degrees + "," + Output + "," + ElectricityFees + "," + PowerLoss + ",'" + Memo + "')";
+                        sSql = sSql + "values(IDENT_CURRENT('dbzhiban.dbo.COST_Schedule'),'" + BMBH + "'," + Degrees.ToString(CultureInfo.InvariantCulture) + "," + Output.ToString(CultureInfo.InvariantCulture) + "," + ElectricityFees.ToString(CultureInfo.InvariantCulture) + "," + PowerLoss.ToString(CultureInfo.InvariantCulture) + ",'" + Memo + "')";
                     }
                     else
                     {
                         sSql = "insert into dbo.COST_Schedule_ElectricityFees(SDID,cDeptCode,iDegrees,iOutput,iElectricityFees,iPowerLoss,cMemo)";
-                        sSql = sSql + "values(" + m_ScheduleID + ",'" + BMBH + "'," + Degrees + "," + Output + "," + ElectricityFees + "," + PowerLoss + ",'" + Memo + "')";
+                        sSql = sSql + "values(" + m_ScheduleID + ",'" + BMBH + "'," + Degrees.ToString(CultureInfo.InvariantCulture) + "," + Output.ToString(CultureInfo.InvariantCulture) + "," + ElectricityFees.ToString(CultureInfo.InvariantCulture) + "," + PowerLoss.ToString(CultureInfo.InvariantCulture) + ",'" + Memo + "')";
                     }
                     arrList.Add(sSql);
                 }
@@ -691,7 +692,7 @@ namespace DailyReport.DailyReport
                         btnSave.Enabled = true;
                         if (m_ScheduleID == 0)
                         {
-                            m_ScheduleID = Common.ParseToInt32(Common.Data.GetOneResult("select IDENT_CURRENT('dbzhiban.dbo.COST_Schedule')"));
+                            m_ScheduleID = Common.ParseToInt32(Common.Data.GetOneResult("select ID from dbo.COST_Schedule where iType = 2 and istatus =1 and DailyDate = '" + dateTimePicker1.Value.ToString() + "'"));
                         }
                         getdata(1);
                     }
@@ -996,7 +997,7 @@ namespace DailyReport.DailyReport
                 excelApp.ActiveWindow.SplitRow = 1;
                 excelApp.ActiveWindow.FreezePanes = true;
                 range.RowHeight = 18;
-                workBook.SaveAs(dlg.FileName, Excel.XlFileFormat.xlAddIn, System.Type.Missing, System.Type.Missing, System.Type.Missing, System.Type.Missing, Excel.XlSaveAsAccessMode.xlNoChange, System.Type.Missing, System.Type.Missing, System.Type.Missing, System.Type.Missing, System.Type.Missing);
+                workBook.SaveAs(dlg.FileName, Excel.XlFileFormat.xlWorkbookNormal, System.Type.Missing, System.Type.Missing, System.Type.Missing, System.Type.Missing, Excel.XlSaveAsAccessMode.xlNoChange, System.Type.Missing, System.Type.Missing, System.Type.Missing, System.Type.Missing, System.Type.Missing);
                 string sMsg = GetMsg("msg_dzd_success");
                 if (sMsg.ToLower() == "not found") sMsg = "导出成功！";
                 MessageBox.Show(sMsg);
