@@ -3,6 +3,7 @@ using Excel = Microsoft.Office.Interop.Excel;
 using System.ComponentModel;
 using System.Data;
 using System.Drawing;
+using System.Globalization;
 using System.Reflection;
 using System.Windows.Forms;
 using YCH;
@@ -85,7 +86,7 @@ namespace DailyReport.DailyReport
             {
                 string strSQL;
                 strSQL = "select ID from dbo.COST_Schedule where iType = 1 and istatus =1 and DailyDate = '" + m_date + "'";
-                m_ScheduleID = Convert.ToInt16( YCH.DataBase.Tools.GetNum( Common.Data.GetOneResult( strSQL ) ) );
+                m_ScheduleID = Convert.ToInt32( YCH.DataBase.Tools.GetNum( Common.Data.GetOneResult( strSQL ) ) );
 
                 getdata( 1 );
             }
@@ -144,8 +145,8 @@ namespace DailyReport.DailyReport
 
                 #region 获取进度表ID
 
-                strSQL = "select ID from dbo.COST_Schedule where iType = 1 and istatus =1 and DailyDate = '" + m_date + "'";
-                m_ScheduleID = Convert.ToInt16( YCH.DataBase.Tools.GetNum( Common.Data.GetOneResult( strSQL ) ) );
+                strSQL = "select ID from dbo.COST_Schedule where iType = 1 and istatus =1 and DailyDate = '" + this.dateTimePicker1.Value.ToString() + "'";
+                m_ScheduleID = Convert.ToInt32( YCH.DataBase.Tools.GetNum( Common.Data.GetOneResult( strSQL ) ) );
 
                 #endregion
 
@@ -225,11 +226,11 @@ namespace DailyReport.DailyReport
                         strSQL = "insert into dbo.COST_Schedule_MaterialName(SDID,cItemCode,cName,iQuantity,iMoney,cMemo)";
                         if ( cName == "" )
                         {
-                            strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "',NULL," + iQuantity + "," + iMoney + ",'" + cMemo + "')";
+                            strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "',NULL," + iQuantity.ToString( CultureInfo.InvariantCulture ) + "," + iMoney.ToString( CultureInfo.InvariantCulture ) + ",'" + cMemo + "')";
                         }
                         else
                         {
-                            strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "','" + cName + "'," + iQuantity + "," + iMoney + ",'" + cMemo + "')";
+                            strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "','" + cName + "'," + iQuantity.ToString( CultureInfo.InvariantCulture ) + "," + iMoney.ToString( CultureInfo.InvariantCulture ) + ",'" + cMemo + "')";
                         }
                     }
                     else
@@ -237,11 +238,11 @@ namespace DailyReport.DailyReport
                         strSQL = "insert into dbo.COST_Schedule_MaterialName(SDID,cItemCode,cName,iQuantity,iMoney,cMemo)";
                         if ( cName == "" )
                         {
-                            strSQL += "values(" + m_ScheduleID + ",'" + cCode + "',NULL," + iQuantity + "," + iMoney + ",'" + cMemo + "')";
+                            strSQL += "values(" + m_ScheduleID + ",'" + cCode + "',NULL," + iQuantity.ToString( CultureInfo.InvariantCulture ) + "," + iMoney.ToString( CultureInfo.InvariantCulture ) + ",'" + cMemo + "')";
                         }
                         else
                         {
-                            strSQL += "values(" + m_ScheduleID + ",'" + cCode + "','" + cName + "'," + iQuantity + "," + iMoney + ",'" + cMemo + "')";
+                            strSQL += "values(" + m_ScheduleID + ",'" + cCode + "','" + cName + "'," + iQuantity.ToString( CultureInfo.InvariantCulture ) + "," + iMoney.ToString( CultureInfo.InvariantCulture ) + ",'" + cMemo + "')";
                         }
                     }
                     myAryAddSql.Add( strSQL );
@@ -266,12 +267,12 @@ namespace DailyReport.DailyReport
                     if ( m_ScheduleID == 0 )
                     {
                         strSQL = "insert into dbo.COST_Schedule_MaterialLastYear(SDID,cItemCode,iMoney)";
-                        strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "'," + iMoney + ")";
+                        strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "'," + iMoney.ToString( CultureInfo.InvariantCulture ) + ")";
                     }
                     else
                     {
                         strSQL = "insert into dbo.COST_Schedule_MaterialLastYear(SDID,cItemCode,iMoney)";
-                        strSQL += "values(" + m_ScheduleID + ",'" + cCode + "'," + iMoney + ")";
+                        strSQL += "values(" + m_ScheduleID + ",'" + cCode + "'," + iMoney.ToString( CultureInfo.InvariantCulture ) + ")";
                     }
                     myAryAddSql.Add( strSQL );
                     #endregion
@@ -1222,11 +1223,11 @@ namespace DailyReport.DailyReport
                         strSQL = "insert into dbo.COST_Schedule_MaterialName(SDID,cItemCode,cName,iQuantity,iMoney,cMemo)";
                         if ( cName == "" )
                         {
-                            strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "',NULL," + iQuantity + "," + iMoney + ",'" + cMemo + "')";
+                            strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "',NULL," + iQuantity.ToString( CultureInfo.InvariantCulture ) + "," + iMoney.ToString( CultureInfo.InvariantCulture ) + ",'" + cMemo + "')";
                         }
                         else
                         {
-                            strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "','" + cName + "'," + iQuantity + "," + iMoney + ",'" + cMemo + "')";
+                            strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "','" + cName + "'," + iQuantity.ToString( CultureInfo.InvariantCulture ) + "," + iMoney.ToString( CultureInfo.InvariantCulture ) + ",'" + cMemo + "')";
                         }
                     }
                     else
@@ -1234,11 +1235,11 @@ namespace DailyReport.DailyReport
                         strSQL = "insert into dbo.COST_Schedule_MaterialName(SDID,cItemCode,cName,iQuantity,iMoney,cMemo)";
                         if ( cName == "" )
                         {
-                            strSQL += "values(" + m_ScheduleID + ",'" + cCode + "',NULL," + iQuantity + "," + iMoney + ",'" + cMemo + "')";
+                            strSQL += "values(" + m_ScheduleID + ",'" + cCode + "',NULL," + iQuantity.ToString( CultureInfo.InvariantCulture ) + "," + iMoney.ToString( CultureInfo.InvariantCulture ) + ",'" + cMemo + "')";
                         }
                         else
                         {
-                            strSQL += "values(" + m_ScheduleID + ",'" + cCode + "','" + cName + "'," + iQuantity + "," + iMoney + ",'" + cMemo + "')";
+                            strSQL += "values(" + m_ScheduleID + ",'" + cCode + "','" + cName + "'," + iQuantity.ToString( CultureInfo.InvariantCulture ) + "," + iMoney.ToString( CultureInfo.InvariantCulture ) + ",'" + cMemo + "')";
                         }
                     }
                     myAryAddSql.Add( strSQL );
@@ -1263,12 +1264,12 @@ namespace DailyReport.DailyReport
                     if ( m_ScheduleID == 0 )
                     {
                         strSQL = "insert into dbo.COST_Schedule_MaterialLastYear(SDID,cItemCode,iMoney)";
-                        strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "'," + iMoney + ")";
+                        strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "'," + iMoney.ToString( CultureInfo.InvariantCulture ) + ")";
                     }
                     else
                     {
                         strSQL = "insert into dbo.COST_Schedule_MaterialLastYear(SDID,cItemCode,iMoney)";
-                        strSQL += "values(" + m_ScheduleID + ",'" + cCode + "'," + iMoney + ")";
+                        strSQL += "values(" + m_ScheduleID + ",'" + cCode + "'," + iMoney.ToString( CultureInfo.InvariantCulture ) + ")";
                     }
                     myAryAddSql.Add( strSQL );
                     #endregion
@@ -1289,7 +1290,7 @@ namespace DailyReport.DailyReport
                         // reloaded in mode 1 from the database.
                         if ( m_ScheduleID == 0 )
                         {
-                            m_ScheduleID = Common.ParseToInt32( Common.Data.GetOneResult( "select IDENT_CURRENT('dbo.COST_Schedule')" ) );
+                            m_ScheduleID = Common.ParseToInt32( Common.Data.GetOneResult( "select ID from dbo.COST_Schedule where iType = 1 and istatus =1 and DailyDate = '" + dateTimePicker1.Value.ToString() + "'" ) );
                         }
                         getdata( 1 );
                     }
@@ -1456,9 +1457,9 @@ namespace DailyReport.DailyReport
                 range.RowHeight = 18; //调整行高
 
 
-                // The file name comes from the dialog, but the format passed is xlAddIn, so this
-                // argument decides what is written, not the .xls extension.
-                objWorkBk.SaveAs( sfd.FileName, Excel.XlFileFormat.xlAddIn,
+                // The file name comes from the dialog, and the format passed is a normal workbook,
+                // matching the .xls extension.
+                objWorkBk.SaveAs( sfd.FileName, Excel.XlFileFormat.xlWorkbookNormal,
                           missing, missing, missing, missing, Excel.XlSaveAsAccessMode.xlNoChange,
                           missing, missing, missing, missing, missing );
 
@@ -1609,7 +1610,7 @@ namespace DailyReport.DailyReport
                 range.RowHeight = 18; //调整行高
 
 
-                objWorkBk.SaveAs( sfd.FileName, Excel.XlFileFormat.xlAddIn,
+                objWorkBk.SaveAs( sfd.FileName, Excel.XlFileFormat.xlWorkbookNormal,
                           missing, missing, missing, missing, Excel.XlSaveAsAccessMode.xlNoChange,
                           missing, missing, missing, missing, missing );
 
@@ -2047,11 +2048,11 @@ namespace DailyReport.DailyReport
                         strSQL = "insert into dbo.COST_Schedule_MaterialName(SDID,cItemCode,cName,iQuantity,iMoney,cMemo)";
                         if ( cName == "" )
                         {
-                            strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "',NULL," + iQuantity + "," + iMoney + ",'" + cMemo + "')";
+                            strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "',NULL," + iQuantity.ToString( CultureInfo.InvariantCulture ) + "," + iMoney.ToString( CultureInfo.InvariantCulture ) + ",'" + cMemo + "')";
                         }
                         else
                         {
-                            strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "','" + cName + "'," + iQuantity + "," + iMoney + ",'" + cMemo + "')";
+                            strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "','" + cName + "'," + iQuantity.ToString( CultureInfo.InvariantCulture ) + "," + iMoney.ToString( CultureInfo.InvariantCulture ) + ",'" + cMemo + "')";
                         }
                     }
                     else
@@ -2059,11 +2060,11 @@ namespace DailyReport.DailyReport
                         strSQL = "insert into dbo.COST_Schedule_MaterialName(SDID,cItemCode,cName,iQuantity,iMoney,cMemo)";
                         if ( cName == "" )
                         {
-                            strSQL += "values(" + m_ScheduleID + ",'" + cCode + "',NULL," + iQuantity + "," + iMoney + ",'" + cMemo + "')";
+                            strSQL += "values(" + m_ScheduleID + ",'" + cCode + "',NULL," + iQuantity.ToString( CultureInfo.InvariantCulture ) + "," + iMoney.ToString( CultureInfo.InvariantCulture ) + ",'" + cMemo + "')";
                         }
                         else
                         {
-                            strSQL += "values(" + m_ScheduleID + ",'" + cCode + "','" + cName + "'," + iQuantity + "," + iMoney + ",'" + cMemo + "')";
+                            strSQL += "values(" + m_ScheduleID + ",'" + cCode + "','" + cName + "'," + iQuantity.ToString( CultureInfo.InvariantCulture ) + "," + iMoney.ToString( CultureInfo.InvariantCulture ) + ",'" + cMemo + "')";
                         }
                     }
                     myAryAddSql.Add( strSQL );
@@ -2110,12 +2111,12 @@ namespace DailyReport.DailyReport
                             if ( m_ScheduleID == 0 )
                             {
                                 strSQL = "insert into dbo.COST_Schedule_MaterialLastYear(SDID,cItemCode,iMoney)";
-                                strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "'," + iMoney + ")";
+                                strSQL += "values(IDENT_CURRENT('dbZhiBan.dbo.COST_Schedule'),'" + cCode + "'," + iMoney.ToString( CultureInfo.InvariantCulture ) + ")";
                             }
                             else
                             {
                                 strSQL = "insert into dbo.COST_Schedule_MaterialLastYear(SDID,cItemCode,iMoney)";
-                                strSQL += "values(" + m_ScheduleID + ",'" + cCode + "'," + iMoney + ")";
+                                strSQL += "values(" + m_ScheduleID + ",'" + cCode + "'," + iMoney.ToString( CultureInfo.InvariantCulture ) + ")";
                             }
                             myAryAddSql.Add( strSQL );
                             #endregion
@@ -2211,7 +2212,7 @@ namespace DailyReport.DailyReport
                 
                 string strSQL;
                 strSQL = "select ID from dbo.COST_Schedule where iType = 1 and istatus =1 and DailyDate = '" + m_date + "'";
-                m_ScheduleID = Convert.ToInt16( YCH.DataBase.Tools.GetNum( Common.Data.GetOneResult( strSQL ) ) );
+                m_ScheduleID = Convert.ToInt32( YCH.DataBase.Tools.GetNum( Common.Data.GetOneResult( strSQL ) ) );
 
                 getdata( 1 );
 
