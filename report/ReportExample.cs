@@ -24,7 +24,9 @@ public static class ReportExample
         var report = new DailyReport.Report { sql_connect = "Data Source=localhost,1433;Initial Catalog=DailyReport;User ID=report;Password=report" };
         var users = new Dictionary<string, string>();
         var emails = new Dictionary<string, string>();
-        foreach (DataRow row in report.GetData("Select ID,Name,EMail From DailyReport_User").Rows)
+        var people = report.GetData("Select ID,Name,EMail From DailyReport_User");
+        if (people == null) return 1;
+        foreach (DataRow row in people.Rows)
         {
             users[row[0].ToString()] = row[1].ToString();
             emails[row[0].ToString()] = row[2].ToString();

@@ -137,7 +137,7 @@ namespace DailyReport {
             dt = new DataTable();
             dt = GetData("Select Name,Type,Item,LinesQ,LinesNQ,Time,Note From DailyReport_Data  WHERE Date >= @st_Date AND Date <= @ed_Date", new SqlParameter("@st_Date", st_Date), new SqlParameter("@ed_Date", ed_Date));
             //無資料
-            if (!(dt.Rows.Count > 0))
+            if (dt == null || !(dt.Rows.Count > 0))
             {
                 _status += "未交提醒 今日無資料  \n" + st_Date + " ~ " + ed_Date + "\n";
                 return;
@@ -279,7 +279,7 @@ namespace DailyReport {
             {
                 dt = GetData("Select Name,Type,Item,LinesQ,LinesNQ,Time,Note From DailyReport_Data  WHERE Date >= @st_Date AND Date <= @ed_Date", new SqlParameter("@st_Date", st_Date), new SqlParameter("@ed_Date", ed_Date));
                 //無資料
-                if (!(dt.Rows.Count > 0))
+                if (dt == null || !(dt.Rows.Count > 0))
                 {
                     _status += "There are no Data at \n" + st_Date + " ~ " + ed_Date + "\n";
                     return;
@@ -314,7 +314,7 @@ namespace DailyReport {
             {
                 dt = GetData("Select Type,Item,Time From DailyReport_Data  WHERE Date >= @st_Date AND Date <= @ed_Date", new SqlParameter("@st_Date", st_Date), new SqlParameter("@ed_Date", ed_Date));
                 //無資料
-                if (!(dt.Rows.Count > 0))
+                if (dt == null || !(dt.Rows.Count > 0))
                 {
                     _status += "There are no Data at \n" + st_Date + " ~ " + ed_Date + "\n";
                     return;
@@ -328,7 +328,9 @@ namespace DailyReport {
                     add_data.Type = dr[0].ToString();
                     add_data.Item = dr[1].ToString();
                     //因防呆,時間可能有全形or中文
-                    add_data.Hours = Convert.ToDouble(ToNarrow(dr[2].ToString()));
+                    double hours;
+                    double.TryParse(ToNarrow(dr[2].ToString()), out hours);
+                    add_data.Hours = hours;
                     all_hours += add_data.Hours;
                     Report_Data_Week.Add(add_data);
                 }
@@ -823,9 +825,10 @@ namespace DailyReport {
             }
             finally
             {
-                // The client is disposed whether or not the send succeeds. Send errors are
-                // rethrown to the caller.
+                // The client and the message, which holds the attached files open, are disposed
+                // whether or not the send succeeds. Send errors are rethrown to the caller.
                 client.Dispose();
+                msg.Dispose();
             }
         }
 
