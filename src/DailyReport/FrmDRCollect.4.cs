@@ -399,7 +399,7 @@ namespace DailyReport.DailyReport
                 {
                     System.IO.File.Delete(saveFileName);
                 }
-                m_objWorkBook.SaveAs(saveFileName, Excel.XlFileFormat.xlAddIn,
+                m_objWorkBook.SaveAs(saveFileName, Excel.XlFileFormat.xlWorkbookNormal,
                                 Type.Missing, Type.Missing, Type.Missing, Type.Missing,
                                 Excel.XlSaveAsAccessMode.xlNoChange,
                                 Type.Missing, Type.Missing, Type.Missing, Type.Missing, Type.Missing);

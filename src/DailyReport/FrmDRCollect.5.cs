@@ -478,7 +478,7 @@ namespace DailyReport.DailyReport
                 // land on whichever sheet is active; each Worksheets.Add activates the sheet it
                 // creates, so every fill loop must come right after its own Add and before the
                 // next one.
-                objBook.SaveAs(sfd.FileName, Excel.XlFileFormat.xlAddIn, Type.Missing, Type.Missing, Type.Missing, Type.Missing, Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange, Type.Missing, Type.Missing, Type.Missing, Type.Missing, Type.Missing);
+                objBook.SaveAs(sfd.FileName, Excel.XlFileFormat.xlWorkbookNormal, Type.Missing, Type.Missing, Type.Missing, Type.Missing, Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange, Type.Missing, Type.Missing, Type.Missing, Type.Missing, Type.Missing);
 
                 MessageBox.Show("导出成功");
 
