@@ -243,7 +243,7 @@ namespace DailyReport.DailyReport
 
                     XMLData = XMLData + "<ValueDetail";
                     XMLData = XMLData + " ItemID=\"" + iItemID + "\"";
-                    XMLData = XMLData + " iValue=\"" + iTemp + "\"";
+                    XMLData = XMLData + " iValue=\"" + iTemp.ToString(CultureInfo.InvariantCulture) + "\"";
                     XMLData = XMLData + " cMemo=\"" + System.Security.SecurityElement.Escape(cMemo) + "\"";
                     XMLData = XMLData + " />";
                 }

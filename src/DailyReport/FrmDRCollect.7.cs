@@ -489,7 +489,7 @@ namespace DailyReport.DailyReport
                 iVMonth = dt.Rows[i]["当月累计"].ToString().Contains("%") ? Common.ParseStringToDecimal(dt.Rows[i]["当月累计"].ToString().Replace("%", "")) / 100 : Common.ParseStringToDecimal(dt.Rows[i]["当月累计"].ToString());
                 // Single quotes in the item code are doubled to keep the SQL string literal
                 // intact.
-                sqlstr = "INSERT into COST_DailyReport_ValueTotalized([DailyDate],[cItemCode],[iVMonth],[iExchanged],[dCreateDate]) values('" + this.m_dDate + "','" + cItemCode.Replace("'", "''") + "'," + iVMonth + "," + iExchanged + ",getdate())";
+                sqlstr = "INSERT into COST_DailyReport_ValueTotalized([DailyDate],[cItemCode],[iVMonth],[iExchanged],[dCreateDate]) values('" + this.m_dDate + "','" + cItemCode.Replace("'", "''") + "'," + iVMonth.ToString(System.Globalization.CultureInfo.InvariantCulture) + "," + iExchanged + ",getdate())";
                 sqlList.Add(sqlstr);
             }
             try
