@@ -692,9 +692,9 @@ namespace DailyReport.DailyReport
                 //取消月结余原材料=总的核算基数-在制品金额
                 if ((iCol == 4 || iCol == 5)  &&(cCode == "D152" || cCode == "D153" || cCode == "D154" || cCode == "D155"))
                 {
-                    string  aa2 = "~D004~";
-                    string    aa = "(~D004~-~D197~)";
-                    dt.Rows[i]["FormulaValue"] =  dt.Rows[i]["FormulaValue"].ToString().Replace(aa2, aa);
+                    string  sNewItemCode = "~D004~";
+                    string    sNewCMTItemCode = "(~D004~-~D197~)";
+                    dt.Rows[i]["FormulaValue"] =  dt.Rows[i]["FormulaValue"].ToString().Replace(sNewItemCode, sNewCMTItemCode);
 
                 }
 
