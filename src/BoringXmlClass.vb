@@ -284,7 +284,7 @@ Public Class BoringXMLClass
         settings.XmlResolver = Nothing
         Try
             'XmlReaderオブジェクトを作成する
-            Dim reader As XmlReader = XmlReader.Create(fpath, settings)
+            Using reader As XmlReader = XmlReader.Create(fpath, settings)
             ' Counts the declaration and the DOCTYPE. Each occurs at most once before the root
             ' element, so 2 means both have been seen and reading can stop early.
             Dim cout As Integer = 0
@@ -321,6 +321,7 @@ Public Class BoringXMLClass
                 End If
             Loop
             reader.Close()
+            End Using
         Catch ex As Exception
             ' Any failure while opening or reading gives 0, including malformed markup met before
             ' both nodes are seen.
