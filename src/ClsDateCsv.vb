@@ -300,6 +300,7 @@ Public Class ClsDateCsv
         ' When the file is missing, the list keeps its previous content and is not cleared.
         If IO.File.Exists(NCsvPath) Then
             sw = New IO.StreamReader(NCsvPath, _enc)
+            Try
             ' Clear runs only after the reader opens, so a failure to open also leaves the old
             ' content.
             Call ListNCsv.Clear()
@@ -318,7 +319,9 @@ Public Class ClsDateCsv
                 Call ListNCsv.Add(wrcStrcUpDate)
                 _tmpList = ReadOneLine(sw, _flgEOS)
             End While
-            sw.Close()
+            Finally
+                sw.Close()
+            End Try
         End If
 
     End Sub
@@ -332,6 +335,7 @@ Public Class ClsDateCsv
 
         If IO.File.Exists(SampleCsvPath) Then
             sw = New IO.StreamReader(SampleCsvPath, _enc)
+            Try
             Call ListSampleCsv.Clear()
             _flgEOS = False
             _tmpList = ReadOneLine(sw, _flgEOS)
@@ -345,7 +349,9 @@ Public Class ClsDateCsv
                 Call ListSampleCsv.Add(wrcStrcUpLowDate)
                 _tmpList = ReadOneLine(sw, _flgEOS)
             End While
-            sw.Close()
+            Finally
+                sw.Close()
+            End Try
         End If
 
     End Sub
@@ -360,6 +366,7 @@ Public Class ClsDateCsv
         ' This uses the same read pattern and three-field rule as ReadSampleCsv.
         If IO.File.Exists(Test1CsvPath) Then
             sw = New IO.StreamReader(Test1CsvPath, _enc)
+            Try
             Call ListTest1Csv.Clear()
             _flgEOS = False
             _tmpList = ReadOneLine(sw, _flgEOS)
@@ -370,7 +377,9 @@ Public Class ClsDateCsv
                 Call ListTest1Csv.Add(wrcStrcUpLowDate)
                 _tmpList = ReadOneLine(sw, _flgEOS)
             End While
-            sw.Close()
+            Finally
+                sw.Close()
+            End Try
         End If
 
     End Sub
@@ -385,6 +394,7 @@ Public Class ClsDateCsv
         ' This uses the same read pattern and three-field rule as ReadSampleCsv.
         If IO.File.Exists(Test2CsvPath) Then
             sw = New IO.StreamReader(Test2CsvPath, _enc)
+            Try
             Call ListTest2Csv.Clear()
             _flgEOS = False
             _tmpList = ReadOneLine(sw, _flgEOS)
@@ -395,7 +405,9 @@ Public Class ClsDateCsv
                 Call ListTest2Csv.Add(wrcStrcUpLowDate)
                 _tmpList = ReadOneLine(sw, _flgEOS)
             End While
-            sw.Close()
+            Finally
+                sw.Close()
+            End Try
         End If
 
     End Sub
@@ -410,6 +422,7 @@ Public Class ClsDateCsv
         ' This uses the same read pattern and three-field rule as ReadSampleCsv.
         If IO.File.Exists(Test3pCsvPath) Then
             sw = New IO.StreamReader(Test3pCsvPath, _enc)
+            Try
             Call ListTest3pCsv.Clear()
             _flgEOS = False
             _tmpList = ReadOneLine(sw, _flgEOS)
@@ -420,7 +433,9 @@ Public Class ClsDateCsv
                 Call ListTest3pCsv.Add(wrcStrcUpLowDate)
                 _tmpList = ReadOneLine(sw, _flgEOS)
             End While
-            sw.Close()
+            Finally
+                sw.Close()
+            End Try
         End If
 
     End Sub
@@ -435,6 +450,7 @@ Public Class ClsDateCsv
         ' This uses the same read pattern and three-field rule as ReadSampleCsv.
         If IO.File.Exists(Test3sCsvPath) Then
             sw = New IO.StreamReader(Test3sCsvPath, _enc)
+            Try
             Call ListTest3sCsv.Clear()
             _flgEOS = False
             _tmpList = ReadOneLine(sw, _flgEOS)
@@ -445,7 +461,9 @@ Public Class ClsDateCsv
                 Call ListTest3sCsv.Add(wrcStrcUpLowDate)
                 _tmpList = ReadOneLine(sw, _flgEOS)
             End While
-            sw.Close()
+            Finally
+                sw.Close()
+            End Try
         End If
 
     End Sub
@@ -459,6 +477,7 @@ Public Class ClsDateCsv
 
         If IO.File.Exists(Test4CsvPath) Then
             sw = New IO.StreamReader(Test4CsvPath, _enc)
+            Try
             Call ListTest4Csv.Clear()
             _flgEOS = False
             _tmpList = ReadOneLine(sw, _flgEOS)
@@ -472,7 +491,9 @@ Public Class ClsDateCsv
                 Call ListTest4Csv.Add(wrcStrcUpLowTestDate)
                 _tmpList = ReadOneLine(sw, _flgEOS)
             End While
-            sw.Close()
+            Finally
+                sw.Close()
+            End Try
         End If
 
     End Sub
