@@ -223,7 +223,7 @@ Public Class ClsHeaderCsv
             sw.WriteLine("自然水位測定時掘進長," & DepthWlNat)
             sw.WriteLine("自然水位測定時ケーシング深度," & CasWlNat)
             sw.WriteLine("作業前孔内水位測定時刻," & TimeWlBef)
-            sw.WriteLine("作業後孔内水位　泥水／清水," & MudOrPureBef)
+            sw.WriteLine("作業前孔内水位　泥水／清水," & MudOrPureBef)
             sw.WriteLine("作業後孔内水位測定時刻," & TimeWlAft)
             sw.WriteLine("作業後孔内水位　泥水／清水," & MudOrPureAft)
             sw.WriteLine("天候," & Weather)

@@ -39,6 +39,7 @@ Public Class MainJobTests
 
         Dim boring = Path.Combine(FrmMain.DataPath, "調査A", "B-1")
         Assert.True(File.Exists(Path.Combine(boring, "20261201.csv")))
+        Assert.Contains("作業前孔内水位　泥水／清水,", File.ReadAllText(Path.Combine(boring, "20261201.csv"), Text.Encoding.GetEncoding("Shift_JIS")))
         Assert.Contains("BED0300.DTD", File.ReadAllText(Path.Combine(boring, "Report", "B-1.xml")))
         Assert.Contains("BED0400.DTD", File.ReadAllText(Path.Combine(boring, "Report", "B-1_v4.xml")))
         For Each name In {"SPT", "sample", "test1", "test2", "test3p", "test3s", "test4", "ObserveDigStatus", "DigStatus"}
