@@ -17,7 +17,7 @@ Public Class DataGridViewEx
 
     Protected Overrides Function ProcessDataGridViewKey(e As KeyEventArgs) As Boolean
         If e.KeyCode = Keys.Enter Then
-            Return ProcessTabKey(e.KeyCode)
+            Return ProcessTabKey(e.KeyData)
         End If
         Return MyBase.ProcessDataGridViewKey(e)
     End Function
