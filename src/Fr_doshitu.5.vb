@@ -69,7 +69,9 @@ Partial Public Class Fr_doshitu
                 Round(memo_dgv)
                 CopyDoshituName(memo_dgv)
                 'MEMOデータグリッドの次の行の深度開始に現在のセルの値をコピー
-                memo_dgv(0, memo_dgv.CurrentCell.RowIndex + 1).Value = memo_dgv.CurrentCell.Value
+                If memo_dgv.CurrentCell.RowIndex + 1 < memo_dgv.RowCount Then
+                    memo_dgv(0, memo_dgv.CurrentCell.RowIndex + 1).Value = memo_dgv.CurrentCell.Value
+                End If
         End Select
     End Sub
 
