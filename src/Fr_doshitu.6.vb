@@ -354,8 +354,11 @@ Partial Public Class Fr_doshitu
             memo_dgv("downdep", i).Value = FrmEdit.CXml.Observationdata(i).Lower_depth
             memo_dgv("memo", i).Value = FrmEdit.CXml.Observationdata(i).Record
         Next
-        ' No rows are added here, so this list must fit into the rows already present in memo_dgv.
+        ' Rows are added here as well when this list is longer than the rows present in memo_dgv.
         For i As Integer = 0 To FrmEdit.CDateCsv.ListObserveDigStatus.Count - 1
+            If i >= memo_dgv.RowCount - 1 Then
+                memo_dgv.Rows.Add()
+            End If
             memo_dgv("digProgress", i).Value = FrmEdit.CDateCsv.ListObserveDigStatus(i).Memo
         Next
         memo_dgv.CurrentCell = Nothing
