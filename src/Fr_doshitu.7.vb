@@ -106,7 +106,7 @@ Partial Public Class Fr_doshitu
         Dim result As String = str
         Dim startIndex As Integer = str.LastIndexOf("(")
 
-        If startIndex >= 0 Then
+        If startIndex > 0 AndAlso str(startIndex - 1) = " "c AndAlso str.EndsWith(")") Then
             ' Assumes the "name (symbol)" form written by DisplayUserRockCode, with one space
             ' before the bracket. That space is dropped too, so "A (b)" gives "A". The last "(" is
             ' used, so brackets inside the name are kept.
@@ -174,7 +174,7 @@ Partial Public Class Fr_doshitu
 
     '第一岩相コードの新規追加
     Private Sub UseRockFaceCodeAdd_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UseRockFaceCodeAdd_Btn.Click
-        Dim dt As New fr_addusercode With {.Text = "岩相コードの追加"}
+        Using dt As New fr_addusercode With {.Text = "岩相コードの追加"}
         If dt.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' Name and code are checked against every entry of every kind, so a name used as a
             ' rock face code cannot be reused for a rock code. An empty name or code is rejected
@@ -187,11 +187,12 @@ Partial Public Class Fr_doshitu
                 DisplayUserRockFaceCode()
             End If
         End If
+        End Using
     End Sub
 
     '第一岩石コードの新規追加
     Private Sub UseRockCodeAdd_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UseRockCodeAdd_Btn.Click
-        Dim dt As New fr_addusercode With {.Text = "岩石コードの追加"}
+        Using dt As New fr_addusercode With {.Text = "岩石コードの追加"}
         If dt.ShowDialog = Windows.Forms.DialogResult.OK Then
             If _v3Codes.Any(Function(item) item.Name = dt.Name_TB.Text OrElse item.Code = dt.Code_TB.Text) = True Then
                 MessageBox.Show("追加候補の名称/コードは既に登録されています。", "確認", MessageBoxButtons.OK)
@@ -201,6 +202,7 @@ Partial Public Class Fr_doshitu
                 DisplayUserRockCode()
             End If
         End If
+        End Using
     End Sub
 
     '第一岩相コード削除
