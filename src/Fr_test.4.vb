@@ -449,6 +449,7 @@ Partial Public Class Fr_test
         If frmSelectDate.DialogResult = Windows.Forms.DialogResult.OK Then
             dataGrid(columnIndex, rowIndex).Value = frmSelectDate.StrSelectedDate()
         End If
+        frmSelectDate.Dispose()
     End Sub
 
 #End Region

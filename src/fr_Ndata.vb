@@ -734,6 +734,7 @@ Public Class fr_Ndata
             If dlg.DialogResult = Windows.Forms.DialogResult.OK Then                         '成功した場合は書き込み（キャンセルした場合は何もなし）
                 Ndata_dgvex(e.ColumnIndex, e.RowIndex).Value = dlg.StrSelectedDate  '日付の変更
             End If
+            dlg.Dispose()
         End If
     End Sub
 End Class

@@ -811,6 +811,7 @@ Public Class fr_sample
                 ' date.
                 sample_dgv(e.ColumnIndex, e.RowIndex).Value = datefrmshow.StrSelectedDate
             End If
+            datefrmshow.Dispose()
         End If
     End Sub
 
