@@ -308,22 +308,25 @@ Public Class FrmDigState
                 Dim result As String = FuncDigState.CalcDiggingLength(DgvDiggingTable.Item(ColumnIndexDepSt, selRowIndex).Value, _
                                                                       DgvDiggingTable.Item(ColumnIndexDepEd, selRowIndex).Value)
                 DgvDiggingTable.Item(ColumnIndexLen, selRowIndex).Value = result
-                ' When no length can be worked out, the length cell is cleared and the row's total
-                ' is left as it was.
-                If result Is Nothing Then
-                    Exit Sub
-                End If
+                ' When no length can be worked out, the length cell is cleared and so is the
+                ' row's total.
                 '掘進長累計
                 Dim digLenTotal As New List(Of String)
                 For Each dgvRow As DataGridViewRow In DgvDiggingTable.Rows
-                    If dgvRow.Index <= selRowIndex Then
-                        digLenTotal.Add(dgvRow.Cells.Item(ColumnIndexLen).Value)
+                    If dgvRow.IsNewRow Then
+                        Continue For
+                    End If
+                    digLenTotal.Add(dgvRow.Cells.Item(ColumnIndexLen).Value)
+                    ' This row's total and every total below it are rewritten. Each sums the
+                    ' length cells of its row and every row above it.
+                    If dgvRow.Index >= selRowIndex Then
+                        If String.IsNullOrEmpty(dgvRow.Cells.Item(ColumnIndexLen).Value) Then
+                            dgvRow.Cells.Item(ColumnIndexLenTotal).Value = Nothing
+                        Else
+                            dgvRow.Cells.Item(ColumnIndexLenTotal).Value = FuncDigState.CalcTotalDiggingLength(digLenTotal)
+                        End If
                     End If
                 Next
-                ' Only this row's total is rewritten. It sums the length cells of this row and
-                ' every row above it, so totals in rows further down keep their earlier values
-                ' until those rows' depths are edited.
-                DgvDiggingTable.Item(ColumnIndexLenTotal, selRowIndex).Value = FuncDigState.CalcTotalDiggingLength(digLenTotal)
 
             Case ColumnIndexCoreLen '「コア長採取」
                 '四捨五入して表示

@@ -15,6 +15,27 @@ Public Class EditorGridTests
         Assert.Equal({"1.50", "3", "4", "5", "10", "10", "10", "12", "30"}, Enumerable.Range(0, 9).Select(Function(c) CStr(grid(c, 0).Value)))
     End Sub
 
+    ' 掘進状況: a depth edited above filled rows rewrites the totals of the rows below it too.
+    <Fact>
+    Public Sub DigStateTotalsFollowAnEditedDepth()
+        Dim edit = OpenEdit()
+        edit.BtnDigState.PerformClick()
+        Dim grid = Forms.FrmDigState.DgvDiggingTable
+        ' A depth is put in its cell before the cell is entered, so that leaving it keeps the value;
+        ' it is left for the row's core length, past the time cells, which open a dialog.
+        Dim typeDepth = Sub(column As Integer, row As Integer, text As String)
+                            grid(column, row).Value = text
+                            grid.CurrentCell = grid(column, row)
+                            grid.CurrentCell = grid(7, row)
+                        End Sub
+        typeDepth(0, 0, "0")
+        typeDepth(1, 0, "1")
+        typeDepth(0, 1, "1")
+        typeDepth(1, 1, "3")
+        typeDepth(1, 0, "2")
+        Assert.Equal({"2.00", "4.00"}, {grid(6, 0).Value, grid(6, 1).Value})
+    End Sub
+
     ' 孔内水平載荷試験: a typed mantissa gets E+ and 00, a one-digit exponent gets its zero.
     <Fact>
     Public Sub HorizontalTestGetsExponentFill()
