@@ -10,7 +10,9 @@ Public Class FrmSelectFormat
 		'データフォルダ(例:C:\Data)に入っている *.xls を一覧表示
 		Dim files() As String = IO.Directory.GetFiles(FrmMain.DataPath, "*.xls")
 		For Each file As String In files
-			Me.lbxFormat.Items.Add(Path.GetFileNameWithoutExtension(file))
+			If String.Equals(Path.GetExtension(file), ".xls", StringComparison.OrdinalIgnoreCase) Then
+				Me.lbxFormat.Items.Add(Path.GetFileNameWithoutExtension(file))
+			End If
 		Next
 		If Me.lbxFormat.Items.Count > 0 Then
 			' Selecting the first item keeps SelectedItem set when the button is clicked.
