@@ -127,7 +127,7 @@ Public Class frmMail
 
     'メーラー起動
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        If cbxTestName.SelectedIndex = -1 And cbxBoringName.SelectedIndex = -1 Then
+        If cbxTestName.SelectedIndex = -1 Or cbxBoringName.SelectedIndex = -1 Then
             MessageBox.Show("調査名およびボーリング名を選択してください。", "メール送信", MessageBoxButtons.OK)
         Else
             If chkManual.Checked = True Then
@@ -324,7 +324,7 @@ Public Class frmMail
             While (Not sr.EndOfStream)
                 Dim items() As String = sr.ReadLine().Split(",")
                 Dim setType As Integer = Nothing
-                If Integer.TryParse(items(1), setType) = True Then
+                If items.Length > 1 AndAlso Integer.TryParse(items(1), setType) = True Then
                     If setType = 1 Then             'To
                         toList.Add(items(0))
                     ElseIf setType = 2 Then         'Cc
@@ -366,7 +366,7 @@ Public Class frmMail
     '宛先読み込み( txt → send)
     Private Sub ReadAddress(ByRef msg As MSMAPI.MAPIMessages, ByRef path As String, ByRef rid As Integer)
         Dim encoding As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
-        Dim sr As New System.IO.StreamReader(path, encoding)
+        Using sr As New System.IO.StreamReader(path, encoding)
         While (Not sr.EndOfStream)
             Dim line As String = sr.ReadLine()
             Dim mailaddr As String = line.Split(",")(0)
@@ -374,7 +374,7 @@ Public Class frmMail
             ' Each line has the form "address,type". Type 1 is To, 2 is Cc and 3 is Bcc. Lines
             ' whose second field is not an integer in 1 to 3 are skipped and do not use up an
             ' index.
-            If Integer.TryParse(line.Split(",")(1), addrType) = True Then
+            If line.Split(",").Length > 1 AndAlso Integer.TryParse(line.Split(",")(1), addrType) = True Then
                 If (1 <= addrType) And (addrType <= 3) Then
                     ' RecipIndex is set first so that RecipAddress and RecipType fill that slot.
                     ' rid is passed ByRef so numbering continues across files: if the client file
@@ -386,7 +386,7 @@ Public Class frmMail
                 End If
             End If
         End While
-        sr.Close()
+        End Using
     End Sub
 
     '調査コンボボックスのマウススクロール無効

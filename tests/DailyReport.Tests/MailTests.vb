@@ -57,6 +57,12 @@ Public Class MailTests
         Dim second = Directory.GetFiles(Path.Combine(root, "Mail"), "*.eml").Select(AddressOf File.ReadAllText).Single(Function(t) t <> eml)
         Assert.DoesNotContain("client.example", second)
         Assert.Contains("o1@office.example", second)
+
+        ' A line without a kind, which 宛先設定 lists as no recipient, is passed over.
+        File.AppendAllText(Path.Combine(FrmMain.DataPath, "OfficeAddress.txt"), "o3@office.example" & vbCrLf)
+        Ui.Answer(DialogResult.OK)
+        mail.Button1.PerformClick()
+        Assert.Equal(3, Directory.GetFiles(Path.Combine(root, "Mail"), "*.eml").Length)
     End Sub
 
     ' frmSetAddress reads both address files into its grids and writes them back unchanged.
