@@ -320,7 +320,6 @@ Public Class BoringXMLClass
                     Exit Do
                 End If
             Loop
-            reader.Close()
             End Using
         Catch ex As Exception
             ' Any failure while opening or reading gives 0, including malformed markup met before
