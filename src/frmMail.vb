@@ -368,13 +368,13 @@ Public Class frmMail
         Dim encoding As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
         Using sr As New System.IO.StreamReader(path, encoding)
         While (Not sr.EndOfStream)
-            Dim line As String = sr.ReadLine()
-            Dim mailaddr As String = line.Split(",")(0)
+            Dim items() As String = sr.ReadLine().Split(",")
+            Dim mailaddr As String = items(0)
             Dim addrType As Integer = Nothing
             ' Each line has the form "address,type". Type 1 is To, 2 is Cc and 3 is Bcc. Lines
             ' whose second field is not an integer in 1 to 3 are skipped and do not use up an
             ' index.
-            If line.Split(",").Length > 1 AndAlso Integer.TryParse(line.Split(",")(1), addrType) = True Then
+            If items.Length > 1 AndAlso Integer.TryParse(items(1), addrType) = True Then
                 If (1 <= addrType) And (addrType <= 3) Then
                     ' RecipIndex is set first so that RecipAddress and RecipType fill that slot.
                     ' rid is passed ByRef so numbering continues across files: if the client file
