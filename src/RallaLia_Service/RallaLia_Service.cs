@@ -126,7 +126,7 @@ namespace DailyReport.RallaLia_Service {
         
         /// <remarks/>
         public RallaLia_Service(string ip) {
-            this.Url = "http://" + ip + "/RallaLia_Service/RallaLia_Service.asmx";
+            this.Url = "https://" + ip + "/RallaLia_Service/RallaLia_Service.asmx";
             if ((this.IsLocalFileSystemWebService(this.Url) == true)) {
                 this.UseDefaultCredentials = true;
                 this.useDefaultCredentialsSetExplicitly = false;
