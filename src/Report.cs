@@ -780,7 +780,7 @@ namespace DailyReport {
 
             status += "寄送" + Mial_Main +"\n";
             SmtpClient client = new SmtpClient("mail.company.example");
-            client.Credentials = new NetworkCredential("admin@company.example", "<password>");
+            client.Credentials = new NetworkCredential("admin@company.example", System.Configuration.ConfigurationManager.AppSettings["MailPassword"]);
 
             MailMessage msg = new MailMessage();
             // BIG5 is used so that the Chinese subject and body are encoded in that character set.
