@@ -97,7 +97,7 @@ namespace DailyReport.DailyReport
                 cFileName = cCompanyCoder + "日报调整表" + m_dDate.ToString("yyyyMMdd");
             }
             string cMemo = "";
-            cMemo = txtMemo.Text.Replace("\n", "&#10;");
+            cMemo = System.Security.SecurityElement.Escape(txtMemo.Text).Replace("\n", "&#10;");
             DataSetToExcel_XLS(m_iType, (DataTable)dg1.DataSource, lstColIndex, cCompanyCoder, cFileName, cMemo);
            
             //新增汇总计算记录当前日报
@@ -226,7 +226,7 @@ namespace DailyReport.DailyReport
                 sw2.WriteLine("<NumberFormat ss:Format=\"_ * #,##0.00_ ;_ * \\-#,##0.00_ ;_ * &quot;-&quot;??_ ;_ @_ \"/>");
                 sw2.WriteLine("</Style>");
                 sw2.WriteLine("</Styles>");
-                sw2.WriteLine("<Worksheet ss:Name=\"" + cCompany + "\">");
+                sw2.WriteLine("<Worksheet ss:Name=\"" + System.Security.SecurityElement.Escape(cCompany) + "\">");
                 sw2.WriteLine("<Table ss:ExpandedColumnCount=\"" + nmaxCols
                           + "\" ss:ExpandedRowCount=\"" + nmaxRows + "\" x:FullColumns=\"1\"");
                 sw2.WriteLine(" x:FullRows=\"1\" ss:DefaultColumnWidth=\"60\" ss:DefaultRowHeight=\"24\">");
@@ -256,7 +256,7 @@ namespace DailyReport.DailyReport
                         j = i;
                         if (j > 2)
                         {
-                            sw2.WriteLine("<Cell ss:StyleID=\"sTitle\"><Data ss:Type=\"String\">" + dt.Columns[j].Caption + "</Data></Cell>");
+                            sw2.WriteLine("<Cell ss:StyleID=\"sTitle\"><Data ss:Type=\"String\">" + System.Security.SecurityElement.Escape(dt.Columns[j].Caption) + "</Data></Cell>");
                         }
                     }
                     sw2.WriteLine("</Row>");
@@ -282,7 +282,7 @@ namespace DailyReport.DailyReport
                             // cells still begin at column 3.
                             if ((drs.Length - 1) == 0)
                             {
-                                sw2.WriteLine("<Cell ss:MergeAcross=\"1\" ss:StyleID=\"sItemMerge\"><Data ss:Type=\"String\">" + dr["一级项目"].ToString() + "</Data></Cell>");
+                                sw2.WriteLine("<Cell ss:MergeAcross=\"1\" ss:StyleID=\"sItemMerge\"><Data ss:Type=\"String\">" + System.Security.SecurityElement.Escape(dr["一级项目"].ToString()) + "</Data></Cell>");
                             }
                             else
                             {
@@ -291,15 +291,15 @@ namespace DailyReport.DailyReport
                                     // MergeDown is the number of extra rows, so a group of 4 rows
                                     // gets MergeDown="3". The following rows of the group then
                                     // leave column 1 empty.
-                                    sw2.WriteLine("<Cell ss:MergeDown=\"" + (drs.Length - 1) + "\" ss:StyleID=\"sFirstLevel\"><Data ss:Type=\"String\">" + dr["一级项目"].ToString() + "</Data></Cell>");
-                                    sw2.WriteLine("<Cell ss:StyleID=\"sText\"><Data ss:Type=\"String\">" + dr["项目"].ToString() + "</Data></Cell>");
+                                    sw2.WriteLine("<Cell ss:MergeDown=\"" + (drs.Length - 1) + "\" ss:StyleID=\"sFirstLevel\"><Data ss:Type=\"String\">" + System.Security.SecurityElement.Escape(dr["一级项目"].ToString()) + "</Data></Cell>");
+                                    sw2.WriteLine("<Cell ss:StyleID=\"sText\"><Data ss:Type=\"String\">" + System.Security.SecurityElement.Escape(dr["项目"].ToString()) + "</Data></Cell>");
                                 }
                                 else
                                 {
                                     // Column 1 is covered by the merge from the first row of the
                                     // group, so ss:Index="2" places this cell in column 2. Without
                                     // it the cell would land under the merged area.
-                                    sw2.WriteLine("<Cell ss:Index=\"2\" ss:StyleID=\"sText\"><Data ss:Type=\"String\">" + dr["项目"].ToString() + "</Data></Cell>");
+                                    sw2.WriteLine("<Cell ss:Index=\"2\" ss:StyleID=\"sText\"><Data ss:Type=\"String\">" + System.Security.SecurityElement.Escape(dr["项目"].ToString()) + "</Data></Cell>");
                                 }
                             }
 
@@ -327,7 +327,7 @@ namespace DailyReport.DailyReport
                                         // content.
                                         if (dt.Columns[j].Caption == "备注")
                                         {
-                                            sw2.WriteLine("<Cell ss:StyleID=\"sText\"><Data ss:Type=\"String\">" + colVal + "</Data></Cell>");
+                                            sw2.WriteLine("<Cell ss:StyleID=\"sText\"><Data ss:Type=\"String\">" + System.Security.SecurityElement.Escape(colVal) + "</Data></Cell>");
                                         }
                                         else if (colVal.Contains("%"))
                                         {
