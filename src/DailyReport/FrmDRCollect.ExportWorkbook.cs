@@ -268,6 +268,7 @@ namespace DailyReport.DailyReport
             }
             #endregion
 
+            System.Globalization.CultureInfo currentCulture = System.Threading.Thread.CurrentThread.CurrentCulture; ;
             try
             {
                 SaveFileDialog sfd = new System.Windows.Forms.SaveFileDialog();
@@ -283,9 +284,8 @@ namespace DailyReport.DailyReport
                 objApp = new Excel.ApplicationClass();
                 objApp.Visible = false; ;
                 System.Globalization.CultureInfo excelCulture = new System.Globalization.CultureInfo("en-us");
-                System.Globalization.CultureInfo currentCulture = System.Threading.Thread.CurrentThread.CurrentCulture; ;
                 // The thread culture is switched to en-US before any workbook call, and every
-                // Excel call from here on runs under it.
+                // Excel call from here on runs under it, until the finally block restores it.
                 System.Threading.Thread.CurrentThread.CurrentCulture = excelCulture;
 
                 objBook = objApp.Workbooks.Add(true);
@@ -489,6 +489,7 @@ namespace DailyReport.DailyReport
             }
             finally
             {
+                System.Threading.Thread.CurrentThread.CurrentCulture = currentCulture;
                 // Cleanup runs only once the workbook and the first sheet exist, so a cancelled
                 // dialog or an early failure skips it. The schedule sheets are released
                 // unconditionally inside this block.

@@ -54,8 +54,9 @@ public class ExcelTests
         });
     }
 
-    // 导出 of a viewed day report writes the example report's visible columns into a workbook;
-    // 查看明细 on its 材料费 lists the item's detail rows, date first.
+    // 导出 of a viewed day report writes the example report's visible columns and its memo into a
+    // workbook; 导出全部 gives the screen its culture back; 查看明细 on its 材料费 lists the item's
+    // detail rows, date first.
     [Fact]
     public void DayReportExportWritesTheReportsValues()
     {
@@ -66,6 +67,7 @@ public class ExcelTests
             var form = new FrmDRCollect { m_iType = 0, m_iCollectType = 3, m_dDate = new DateTime(2025, 3, 14), m_DRID = 42 };
             form.Show();
             var path = TempFile("日报表.xls");
+            Ui.Field<RichTextBox>(form, "txtMemo").Text = "三号孔终孔 A&B<C";
             Ui.OnFileDialog(path);
             Ui.Field<Button>(form, "btnExport").PerformClick();
 
@@ -75,7 +77,12 @@ public class ExcelTests
             Assert.Equal("进尺", row.GetCell(1).StringCellValue);
             Assert.Equal(new[] { 40.0, 180, 520, 610, 1480, 1322 }, Enumerable.Range(2, 6).Select(c => row.GetCell(c).NumericCellValue));
             Assert.Equal(13.33, book.GetSheetAt(0).GetRow(3).GetCell(2).NumericCellValue);
+            Assert.Equal("三号孔终孔 A&B<C", book.GetSheetAt(0).GetRow(book.GetSheetAt(0).LastRowNum).GetCell(0).StringCellValue);
             Assert.Contains(Ui.Sent(), s => s.StartsWith("INSERT into COST_DailyReport_ValueTotalized") && s.Contains("'D001',520,"));
+            var culture = System.Threading.Thread.CurrentThread.CurrentCulture;
+            Ui.OnFileDialog(TempFile("全部.xls"));
+            Ui.Field<Button>(form, "btnExportALL").PerformClick();
+            Assert.Equal(culture, System.Threading.Thread.CurrentThread.CurrentCulture);
 
             var grid = Ui.Field<ZhiBanCommon.MyC1FlexGrid>(form, "dg1");
             grid.Select(Enumerable.Range(1, grid.Rows.Count - 1).Single(r => Convert.ToString(grid[r, "ItemCode2"]) == "D157"), 1);
