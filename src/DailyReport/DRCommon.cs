@@ -651,8 +651,8 @@ namespace DailyReport.DailyReport
         {
             // dCreateDate comes from the server clock. The numeric arguments are concatenated
             // directly and the text arguments are quoted through SqlText.
-            sql = "insert into dbo.COST_DailyReport_UploadLog(DRTVID,istatus,dCreateDate,cZBVersion,cModuleVersion,cDBVersion,cIP,cUploader)";
-            sql += "values(" + DRTVID + "," + istatus + ",getdate(),'"+SqlText(cZBVersion)+"','"+SqlText(cModuleVersion)+"','"+SqlText(cDBVersion)+"','"+SqlText(cIP)+"','"+SqlText(cUploader)+"')";
+            sql = "insert into dbo.COST_DailyReport_UploadLog(DRTVID,istatus,dCreateDate,cLog,cZBVersion,cModuleVersion,cDBVersion,cIP,cUploader)";
+            sql += "values(" + DRTVID + "," + istatus + ",getdate(),'"+SqlText(cLog)+"','"+SqlText(cZBVersion)+"','"+SqlText(cModuleVersion)+"','"+SqlText(cDBVersion)+"','"+SqlText(cIP)+"','"+SqlText(cUploader)+"')";
 
             Common.Data.ExecuteNonQuery(sql);
 

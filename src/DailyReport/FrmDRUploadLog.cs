@@ -35,7 +35,7 @@ namespace DailyReport.DailyReport
 
         private void FrmDRUploadLog_Load(object sender, EventArgs e)
         {
-            string sql = "select istatus, dCreateDate, cZBVersion, cModuleVersion, cDBVersion, cIP, cUploader "
+            string sql = "select istatus, dCreateDate, cLog, cZBVersion, cModuleVersion, cDBVersion, cIP, cUploader "
                        + "from dbo.COST_DailyReport_UploadLog where DRTVID=@ID order by dCreateDate desc";
             dg1.DataSource = Common.Data.GetDataTable(sql, new SqlParameter("@ID", Convert.ToDecimal(ID)));
             ResetColumnNames(ref dg1);

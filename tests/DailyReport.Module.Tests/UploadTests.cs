@@ -97,6 +97,7 @@ public class UploadTests
             foreach (var name in new[] { ".csv", ".renyuan.csv", ".dianfei.csv", ".cailiao.csv", ".log.csv" })
                 Assert.Equal(File.ReadAllBytes(Path.Combine(written, "P01" + name)), File.ReadAllBytes(Path.Combine(sent, "P01" + name)));
             Assert.Contains(Ui.Sent(), s => s.StartsWith("update dbo.COST_DailyReport_Value set istatus=5") && s.EndsWith("where ID in(5)"));
+            Assert.Contains(Ui.Sent(), s => s.StartsWith("insert into dbo.COST_DailyReport_UploadLog") && s.Contains(",getdate(),'上报成功',"));
             Directory.Delete(written, true);
             Assert.True(Ui.NoMessageBoxOpen());
         });
