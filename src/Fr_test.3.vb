@@ -271,7 +271,7 @@ Partial Public Class Fr_test
 
             Dim test1 As New ClsDateCsv.StrcUpLowDate()
             test1.UpperDepth = CStr(htest_dgv(0, i).Value)
-            test1.LowerDepth = CStr(htest_dgv(1, i).Value)
+            test1.LowerDepth = CStr(htest_dgv(0, i).Value)
             test1.TestDate = CStr(htest_dgv(15, i).Value)
             FrmEdit.CDateCsv.ListTest1Csv.Add(test1)
         Next

@@ -36,7 +36,8 @@ Public Class EditorGridTests
         Assert.Equal({"2.00", "4.00"}, {grid(6, 0).Value, grid(6, 1).Value})
     End Sub
 
-    ' 孔内水平載荷試験: a typed mantissa gets E+ and 00, a one-digit exponent gets its zero.
+    ' 孔内水平載荷試験: a typed mantissa gets E+ and 00, a one-digit exponent gets its zero; the
+    ' row's date record holds its depth, not its code.
     <Fact>
     Public Sub HorizontalTestGetsExponentFill()
         Dim edit = OpenEdit()
@@ -47,6 +48,10 @@ Public Class EditorGridTests
         TypeCell(grid, 8, 0, "3")
         Assert.Equal("03", grid(8, 0).Value)
         Assert.Empty(Ui.Messages)
+        grid(0, 0).Value = "2.00"
+        grid(1, 0).Value = "1"
+        Forms.Fr_test.Close()
+        Assert.Equal("2.00", CType(edit.CDateCsv.ListTest1Csv(0), ClsDateCsv.StrcUpLowDate).LowerDepth)
     End Sub
 
     ' Reopened 試料採取 and 原位置試験 keep their loaded first row when the first cell is left.
