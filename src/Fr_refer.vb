@@ -159,7 +159,7 @@ Public Class Fr_refer
     '備考: 選択された行を削除、行の最後に空白の行を追加
     Private Sub BtnDelete_Click(sender As Object, e As EventArgs) Handles BtnDelete.Click
 
-        If DgvRefer.CurrentRow IsNot Nothing Then
+        If DgvRefer.CurrentRow IsNot Nothing AndAlso Not DgvRefer.CurrentRow.IsNewRow Then
 
             DgvRefer.Rows.RemoveAt(DgvRefer.CurrentRow.Index)
             ' A blank row is added so the row count stays the same.

@@ -426,7 +426,7 @@ Partial Public Class Fr_test
             For i As Integer = _selectdgv.SelectedRows.Count - 1 To 0 Step -1
                 ' Removing a selected row also drops it from SelectedRows. Counting down keeps the
                 ' items still to be removed at valid positions.
-                _selectdgv.Rows.RemoveAt(_selectdgv.SelectedRows.Item(i).Index)
+                If Not _selectdgv.SelectedRows.Item(i).IsNewRow Then _selectdgv.Rows.RemoveAt(_selectdgv.SelectedRows.Item(i).Index)
             Next
         End If
     End Sub

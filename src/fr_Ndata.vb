@@ -73,7 +73,7 @@ Public Class fr_Ndata
         ' At least one row must remain after the deletion.
         If (_selectdgv.SelectedRows.Count > 0) AndAlso (_selectdgv.RowCount > _selectdgv.SelectedRows.Count) Then   '行選択がある、行数が選択行未満
             For i = _selectdgv.SelectedRows.Count - 1 To 0 Step -1                         '選択行の後ろから消していく   
-                _selectdgv.Rows.RemoveAt(_selectdgv.SelectedRows(i).Index)
+                If Not _selectdgv.SelectedRows(i).IsNewRow Then _selectdgv.Rows.RemoveAt(_selectdgv.SelectedRows(i).Index)
             Next
         End If
     End Sub

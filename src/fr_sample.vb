@@ -413,7 +413,7 @@ Public Class fr_sample
             For i As Integer = _selectdgv.SelectedRows.Count - 1 To 0 Step -1
                 ' Nothing is deleted when every row is selected, so the grid never loses all its
                 ' rows.
-                _selectdgv.Rows.RemoveAt(_selectdgv.SelectedRows(i).Index)
+                If Not _selectdgv.SelectedRows(i).IsNewRow Then _selectdgv.Rows.RemoveAt(_selectdgv.SelectedRows(i).Index)
             Next
         End If
     End Sub

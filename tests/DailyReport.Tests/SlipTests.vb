@@ -55,6 +55,22 @@ Public Class SlipTests
         Assert.Equal(shown, IO.File.ReadAllLines(Path.Combine(FrmMain.SettingPath, "code", "doshitu", "MemoGanbanUser.csv"), Text.Encoding.GetEncoding("Shift_JIS")))
     End Sub
 
+    ' 削除 on the phrase list's new row deletes nothing.
+    <Fact>
+    Public Sub PhraseDeleteOnTheNewRowKeepsTheList()
+        Dim edit = OpenEdit()
+        edit.BtnDoshitu.PerformClick()
+        Dim f = Forms.Fr_doshitu
+        f.TabControl1.SelectedTab = DirectCast(f.memo_dgv.Parent, TabPage)
+        f.memo_dgv.CurrentCell = f.memo_dgv(4, 0)
+        f.BtnDoshituMemo.PerformClick()
+        Dim refer = Forms.Fr_refer
+        Dim rows = refer.DgvRefer.RowCount
+        refer.DgvRefer.CurrentCell = refer.DgvRefer(0, refer.DgvRefer.NewRowIndex)
+        refer.BtnDelete.PerformClick()
+        Assert.Equal(rows, refer.DgvRefer.RowCount)
+    End Sub
+
     <Fact>
     Public Sub DigStateKeepsSamples()
         Dim edit = OpenEdit()
