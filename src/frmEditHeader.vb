@@ -642,12 +642,12 @@ Public Class frmEditHeader
                         frmEdit.CXml.Earthworkdata.Insert(i, earthwork)     '挿入
                         Exit For
                     End If
+                End If
 
-                    ' This point is reached with i at the last index only when no entry is dated
-                    ' later, so the new entry is appended.
-                    If i = frmEdit.CXml.Earthworkdata.Count - 1 Then
-                        frmEdit.CXml.Earthworkdata.Add(earthwork)       '挿入（末尾に追加）
-                    End If
+                ' This point is reached with i at the last index only when no entry is dated
+                ' later, so the new entry is appended.
+                If i = frmEdit.CXml.Earthworkdata.Count - 1 Then
+                    frmEdit.CXml.Earthworkdata.Add(earthwork)       '挿入（末尾に追加）
                 End If
             Next
         End If

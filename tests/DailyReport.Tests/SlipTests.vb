@@ -118,6 +118,18 @@ Public Class SlipTests
         Assert.Equal("", edit.CCsv.Direction)
     End Sub
 
+    ' 標題情報 adds the day's earthwork after an entry whose day is no date.
+    <Fact>
+    Public Sub HeaderSaveAddsTheDaysEarthwork()
+        Dim edit = OpenEdit()
+        edit.CXml.Earthworkdata.Add(New EarthworkStructure With {.Day = ""})
+        edit.BtnEditHeader.PerformClick()
+        Forms.frmEditHeader.txtBoredTotal.Text = "3.00"
+        Forms.frmEditHeader.Close()
+        Assert.Equal({"", "2026-12-01"}, edit.CXml.Earthworkdata.Select(Function(w) w.Day))
+        Assert.Equal("3.00", edit.CXml.Earthworkdata(1).Depth)
+    End Sub
+
     <Fact>
     Public Sub EditOpensTheChosenDate()
         Ui.NewFolders()
