@@ -124,7 +124,7 @@ Partial Public Class Fr_doshitu
         If _selectedDgv.Name <> "doshitu_dgv" AndAlso _selectedDgv.Name <> "ganseki_dgv" AndAlso _selectedDgv.Name <> "ganseki_classic_dgv" Then
             Return
         End If
-        If _selectedDgv.SelectedRows.Count > 0 Then
+        If _selectedDgv.SelectedRows.Count > 0 AndAlso _selectedDgv.RowCount > _selectedDgv.SelectedRows.Count Then
             For i = _selectedDgv.SelectedRows.Count - 1 To 0 Step -1
                 If color_dgv.RowCount > _selectedDgv.SelectedRows.Count Then
                     color_dgv.Rows.RemoveAt(_selectedDgv.SelectedRows(i).Index)
