@@ -62,13 +62,7 @@ Public Class CodeTableTests
 
     <Fact>
     Public Sub MemoListStartsFromShippedDefault()
-        Dim edit = OpenEdit()
-        edit.BtnDoshitu.PerformClick()
-        Dim f = Forms.Fr_doshitu
-        f.TabControl1.SelectedTab = DirectCast(f.memo_dgv.Parent, TabPage)
-        f.memo_dgv.CurrentCell = f.memo_dgv(4, 0)
-        f.BtnDoshituMemo.PerformClick()
-        Ui.Pump()
+        OpenSoilPhraseList()
         Assert.Empty(Ui.Errors)
         Assert.Equal("含水中位。", Forms.Fr_refer.DgvRefer(0, 0).Value)
         Assert.True(File.Exists(Path.Combine(FrmMain.SettingPath, "code", "doshitu", "MemoUser.csv")))

@@ -31,6 +31,18 @@ Friend Module Editors
         Return Forms.FrmEdit
     End Function
 
+    ''' <summary>Opens 土質区分・観察記事 on a new report, and from its first memo cell the phrase list
+    ''' 観察記事(土質) (Fr_refer).</summary>
+    Public Function OpenSoilPhraseList() As Fr_doshitu
+        OpenEdit().BtnDoshitu.PerformClick()
+        Dim f = Forms.Fr_doshitu
+        f.TabControl1.SelectedTab = DirectCast(f.memo_dgv.Parent, TabPage)
+        f.memo_dgv.CurrentCell = f.memo_dgv(4, 0)
+        f.BtnDoshituMemo.PerformClick()
+        Ui.Pump()
+        Return f
+    End Function
+
     ''' <summary>Runs the action with the 標準書式 template in DataPath, and its .set file and
     ''' ExcelMake.exe beside the running exe, where FrmSelectFormat looks for them.</summary>
     Public Sub WithExcelMake(act As Action)

@@ -38,13 +38,7 @@ Public Class SlipTests
 
     <Fact>
     Public Sub PhraseListsDoNotMix()
-        Dim edit = OpenEdit()
-        edit.BtnDoshitu.PerformClick()
-        Dim f = Forms.Fr_doshitu
-        f.TabControl1.SelectedTab = DirectCast(f.memo_dgv.Parent, TabPage)
-        f.memo_dgv.CurrentCell = f.memo_dgv(4, 0)
-        f.BtnDoshituMemo.PerformClick()
-        Ui.Pump()
+        Dim f = OpenSoilPhraseList()
         f.BtnGanbanMemo.PerformClick()
         f.BtnDoshituMemo.PerformClick()
         f.BtnGanbanMemo.PerformClick()
@@ -58,12 +52,7 @@ Public Class SlipTests
     ' 削除 on the phrase list's new row deletes nothing.
     <Fact>
     Public Sub PhraseDeleteOnTheNewRowKeepsTheList()
-        Dim edit = OpenEdit()
-        edit.BtnDoshitu.PerformClick()
-        Dim f = Forms.Fr_doshitu
-        f.TabControl1.SelectedTab = DirectCast(f.memo_dgv.Parent, TabPage)
-        f.memo_dgv.CurrentCell = f.memo_dgv(4, 0)
-        f.BtnDoshituMemo.PerformClick()
+        OpenSoilPhraseList()
         Dim refer = Forms.Fr_refer
         Dim rows = refer.DgvRefer.RowCount
         refer.DgvRefer.CurrentCell = refer.DgvRefer(0, refer.DgvRefer.NewRowIndex)
